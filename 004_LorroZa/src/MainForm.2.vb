@@ -1,0 +1,7 @@
+Imports System.ComponentModel
+Imports ETABSv17
+
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+End Class
