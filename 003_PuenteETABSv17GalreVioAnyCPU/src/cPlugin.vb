@@ -14,7 +14,7 @@ Public Class cPlugin
     Public Sub Main(ByRef SapModel As ETABSv17.cSapModel, ByRef ISapPlugin As ETABSv17.cPluginCallback)
 
 
-        Dim _Form As New FormStart
+        Dim _Form As New FormDatas
         Try
             _Form.setParentPluginObject(Me)
             _Form.setSapModel(SapModel, ISapPlugin)
