@@ -62,4 +62,28 @@ Public Module Ayudas
         Return textos
     End Function
 
+    ''' <summary>
+    ''' Ejecuta Accion y, en cuanto se abre un formulario modal de tipo T, le aplica AlAbrirse una
+    ''' vez (que debe cerrarlo).
+    ''' </summary>
+    Public Sub ConDialogo(Of T As Form)(Accion As Action, AlAbrirse As Action(Of T))
+        Dim hecho As Boolean = False
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f IsNot Nothing AndAlso Not hecho Then
+                                       hecho = True
+                                       reloj.Stop()
+                                       AlAbrirse(f)
+                                   End If
+                               End Sub
+        reloj.Start()
+        Try
+            Accion()
+        Finally
+            reloj.Dispose()
+        End Try
+        Assert.True(hecho, "No se abrió " & GetType(T).Name)
+    End Sub
+
 End Module

@@ -390,7 +390,7 @@ Partial Public Class MainForm
     ''' Pumps pending window messages and repaints, so label changes appear between the blocking
     ''' startup calls.
     ''' </summary>
-    Public Sub RefreshAndWait(ByRef T As Integer)
+    Public Sub RefreshAndWait(Optional ByRef T As Integer = 0)
         Dim counter, step1 As Integer
         step1 = 10
         counter = 0

@@ -5,16 +5,6 @@ Imports ETABSv17
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    <DllImport("user32.DLL", EntryPoint:="SetWindowPos")> _
-    Private Shared Sub SetWindowPos(ByVal hWnd As Integer, _
-        ByVal hWndInsertAfter As Integer, _
-        ByVal X As Integer, _
-        ByVal Y As Integer, _
-        ByVal cx As Integer, _
-        ByVal cy As Integer, _
-        ByVal wFlags As Integer)
-    End Sub
-
     ''' <summary>
     ''' True hides the options and shows the loading view; False restores them.
     ''' </summary>
