@@ -22,6 +22,7 @@ Public Class ComplementoRevitTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Restaurar.Reverse()
         Restaurar.ForEach(Sub(r) r())
         Directory.Delete(Carpeta, True)
     End Sub

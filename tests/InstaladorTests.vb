@@ -20,6 +20,7 @@ Public Class InstaladorTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Restaurar.Reverse()
         Restaurar.ForEach(Sub(r) r())
         Directory.Delete(Carpeta, True)
     End Sub

@@ -19,6 +19,7 @@ Public Class PluginEtabsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
+        Restaurar.Reverse()
         Restaurar.ForEach(Sub(r) r())
         Directory.Delete(Carpeta, True)
     End Sub
