@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports Microsoft.Win32
 
 ''' <summary>
 ''' Ayudas de las pruebas: valores del registro que se restauran al terminar, argumentos de la

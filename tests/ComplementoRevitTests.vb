@@ -1,9 +1,3 @@
-Imports System.Globalization
-Imports System.IO
-Imports Autodesk.Revit.DB
-Imports Autodesk.Revit.UI
-Imports Microsoft.Win32
-Imports Revit.Interop.Galrevio
 
 Public Class ComplementoRevitTests
     Implements IDisposable

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports Instalar_Revit_Interop_Galrevio
 
 Public Class InstaladorTests
     Implements IDisposable
@@ -16,7 +14,7 @@ Public Class InstaladorTests
         For anio = 2016 To 2020
             File.Delete(Path.Combine(Addins, anio.ToString, "Galrevio.addin"))
         Next
-        FijarArgumentos(GetType(MainForm).Assembly)
+        FijarArgumentos(GetType(Instalar_Revit_Interop_Galrevio.MainForm).Assembly)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -26,7 +24,7 @@ Public Class InstaladorTests
     End Sub
 
     Private Function Cargar() As String
-        Using f As New MainForm
+        Using f As New Instalar_Revit_Interop_Galrevio.MainForm
             f.Show()
             Return f.TextBox1.Text
         End Using
@@ -55,9 +53,9 @@ Public Class InstaladorTests
     <Fact>
     Public Sub ConArgumentoSeCierraAlInstalar()
         Restaurar.Add(FijarValor(Clave, "11.3.0", Path.Combine(Carpeta, "Galrevio.exe")))
-        FijarArgumentos(GetType(MainForm).Assembly, "silent")
+        FijarArgumentos(GetType(Instalar_Revit_Interop_Galrevio.MainForm).Assembly, "silent")
 
-        Using f As New MainForm
+        Using f As New Instalar_Revit_Interop_Galrevio.MainForm
             f.Show()
             Assert.True(f.IsDisposed OrElse Not f.Visible)
             Assert.Equal("", f.TextBox1.Text)

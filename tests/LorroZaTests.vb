@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports ETABSv17
-Imports LorroZa
 
 Public Class LorroZaTests
     Implements IDisposable
@@ -16,8 +12,8 @@ Public Class LorroZaTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        MainForm.myCsiModel = Nothing
-        MainForm.myCsiObject = Nothing
+        LorroZa.MainForm.myCsiModel = Nothing
+        LorroZa.MainForm.myCsiObject = Nothing
         LorroZa.My.MyProject.Forms.MainForm = Nothing
         Directory.Delete(Carpeta, True)
     End Sub
@@ -40,15 +36,15 @@ Public Class LorroZaTests
     End Sub
 
     ''' <summary>Arranca MainForm como lo hace el programa: instancia por defecto y el fichero como argumento.</summary>
-    Private Function Arrancar(Optional Programa As String = "ETABS") As MainForm
+    Private Function Arrancar(Optional Programa As String = "ETABS") As LorroZa.MainForm
         EscribirDatos(Programa)
-        FijarArgumentos(GetType(MainForm).Assembly, Datos)
-        Dim f As MainForm = LorroZa.My.MyProject.Forms.MainForm
+        FijarArgumentos(GetType(LorroZa.MainForm).Assembly, Datos)
+        Dim f As LorroZa.MainForm = LorroZa.My.MyProject.Forms.MainForm
         f.Show()
         Return f
     End Function
 
-    Private Function Generar() As MainForm
+    Private Function Generar() As LorroZa.MainForm
         Dim f = Arrancar()
         f.edModelPath.Text = Carpeta
         f.btGenModel.PerformClick()
@@ -76,18 +72,18 @@ Public Class LorroZaTests
     Public Sub CargaElMuroYConectaConElPrograma(Programa As String, ProgID As String)
         Dim f = Arrancar(Programa)
 
-        Assert.True(CBool(GetType(MainForm).GetField("AllowPaint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+        Assert.True(CBool(GetType(LorroZa.MainForm).GetField("AllowPaint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
         Assert.Equal({Trasdos, Sobrecarga}, f.chlbLoadCases.Items.Cast(Of String).ToArray())
         Assert.Equal({"0.2", "0.18"}, {f.edIntX.Text, f.edIntZ.Text})
-        Assert.Equal(ProgID, MainForm.myCsiObject.ProgID)
-        Assert.True(MainForm.myCsiObject.Iniciado)
+        Assert.Equal(ProgID, LorroZa.MainForm.myCsiObject.ProgID)
+        Assert.True(LorroZa.MainForm.myCsiObject.Iniciado)
         Assert.Contains("versión 17 de " & Programa, f.lbVersion.Text)
     End Sub
 
     <Fact>
     Public Sub UnFicheroMalFormadoNoSeCarga()
         File.WriteAllLines(Datos, {"SCMCONCSIFileCode&3$", "fila sin separador", "SCMCONCSIAppType&tNac$"})
-        Using f As New MainForm
+        Using f As New LorroZa.MainForm
             Assert.False(f.LoadData(Datos))
         End Using
     End Sub
@@ -97,12 +93,12 @@ Public Class LorroZaTests
         Dim textos = Mensajes(Sub() Arrancar("Otro"))
 
         Assert.StartsWith("Ocurrió un error al intentar inicializar el plugins", Assert.Single(textos))
-        Assert.Null(MainForm.myCsiObject)
+        Assert.Null(LorroZa.MainForm.myCsiObject)
     End Sub
 
     <Fact>
     Public Sub SinArgumentoTermina()
-        Dim exe As String = GetType(MainForm).Assembly.Location
+        Dim exe As String = GetType(LorroZa.MainForm).Assembly.Location
         Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
             Assert.True(p.WaitForExit(60000))
         End Using
@@ -111,7 +107,7 @@ Public Class LorroZaTests
     <Fact>
     Public Sub GeneraElModeloDelMuroGuardadoYAnalizado()
         Dim f = Generar()
-        Dim m As cSapModel = MainForm.myCsiModel
+        Dim m As cSapModel = LorroZa.MainForm.myCsiModel
 
         Assert.Equal("         Actualizar Modelo", f.btGenModel.Text)
         Dim n As Integer, nombres() As String = Nothing
@@ -144,7 +140,7 @@ Public Class LorroZaTests
         Dim fichero As String = Path.Combine(Path.GetTempPath(), "CSITOSHC_CYVIVIK")
         File.Delete(fichero)
 
-        ConDialogo(Of FormData)(Sub() f.btSendToGalrevio.PerformClick(),
+        ConDialogo(Of LorroZa.FormData)(Sub() f.btSendToGalrevio.PerformClick(),
                                 Sub(d)
                                     Assert.Equal({"D + ET"}, d.chlbCombos.CheckedItems.Cast(Of String).ToArray())
                                     Assert.Equal(6, d.chlbJoints.CheckedItems.Count)
@@ -160,6 +156,20 @@ Public Class LorroZaTests
         Assert.Equal(12, lineas.Length)
         Dim total = lineas.Skip(6).Sum(Function(l) Double.Parse(l.Split("&"c)(4), Globalization.CultureInfo.CurrentCulture))
         Assert.Equal(-17.4 - 0.9, total, 6)
+    End Sub
+
+    <Fact>
+    Public Sub CierraElModeloSoloTrasConfirmar()
+        Dim f = Generar()
+
+        Dim textos = Mensajes(Sub() f.btCloseModel.PerformClick(), DialogResult.No)
+        Assert.StartsWith("Esta acción cerrará el modelo de ETABS actual sin guardar los cambios realizados", Assert.Single(textos))
+        Assert.NotNull(LorroZa.MainForm.myCsiObject)
+        Dim programa = LorroZa.MainForm.myCsiObject
+        Mensajes(Sub() f.btCloseModel.PerformClick(), DialogResult.Yes)
+        Assert.Null(LorroZa.MainForm.myCsiObject)
+        Assert.False(programa.Iniciado)
+        Assert.Equal("      Generar Modelo", f.btGenModel.Text)
     End Sub
 
     <Fact>

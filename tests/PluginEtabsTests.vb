@@ -1,6 +1,3 @@
-Imports System.IO
-Imports ETABSv17
-Imports Puente_ETABSv17_GalreVio_AnyCPU
 
 Public Class PluginEtabsTests
     Implements IDisposable, cPluginCallback

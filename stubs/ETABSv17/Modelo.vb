@@ -1,8 +1,6 @@
 ' SUSTITUTO DE ETABS: no es la API de ETABS v17. El modelo guarda lo que se le da (valores en kN
 ' y m; las unidades activas se recuerdan pero no se convierten) y lo escribe y lee en un formato
 ' de líneas propio de este sustituto.
-Imports System.Globalization
-Imports System.IO
 
 Public Class cSapModel
     Friend Unidades As eUnits = eUnits.kip_in_F

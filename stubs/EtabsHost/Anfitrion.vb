@@ -1,6 +1,5 @@
 ' SUSTITUTO DE ETABS: no es ETABS. Hace lo que ETABS hace al lanzar el plug-in: crea el programa,
 ' lo arranca, abre el modelo dado y llama a cPlugin.Main; Finish termina el proceso con su código.
-Imports ETABSv17
 
 Public Module Anfitrion
 

@@ -3,8 +3,6 @@
 '   Galrevio send <fichero>     entrega al complemento de Revit los valores name=value del fichero;
 '   Galrevio <fichero>          recibe el fichero del plug-in de ETABS (lo imprime y lo anota);
 '   Galrevio [OpenMod:<código>] anota la petición de abrir Galrevio o uno de sus módulos.
-Imports System.IO
-Imports Microsoft.Win32
 
 Public Module Programa
 

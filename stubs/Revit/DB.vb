@@ -2,8 +2,6 @@
 ' separadas por tabuladores: FAMILIA nombre, PARAMETRO familia nombre valor (pies), NIVEL nombre
 ' cota (pies) y VIGA familia x1 y1 z1 x2 y2 z2 (vigas de la vista activa). Los cambios necesitan
 ' una transacción iniciada en su documento, como en Revit.
-Imports System.Globalization
-Imports System.IO
 
 Namespace DB
 

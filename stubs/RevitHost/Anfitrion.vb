@@ -1,10 +1,6 @@
 ' SUSTITUTO DE REVIT: no es Revit. Hace lo que Revit hace con un comando externo: lee el
 ' manifiesto Galrevio.addin del año dado, carga su ensamblado, crea su clase, llama a Execute e
 ' imprime el resultado y el contenido del documento activo.
-Imports System.IO
-Imports System.Reflection
-Imports System.Xml.Linq
-Imports Autodesk.Revit.UI
 
 Public Module Anfitrion
 
