@@ -144,6 +144,19 @@ Public Class PluginEtabsTests
     End Sub
 
     <Fact>
+    Public Sub LaAyudaSeAbreYCerrarDevuelveElControl()
+        Dim m = Modelo(True)
+        Arrancar(m)
+
+        ConDialogo(Of FormHelp)(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.imagHelp, {EventArgs.Empty}),
+                                Sub(h) h.btCerrar.PerformClick())
+        Assert.Equal(-1, Codigo)
+        Form.Close()
+        Assert.Equal(0, Codigo)
+        Assert.Equal(eUnits.kip_in_F, m.GetPresentUnits())
+    End Sub
+
+    <Fact>
     Public Sub SinGalrevioInstaladoLoDiceYNoEnvia()
         Arrancar(Modelo(True))
         Assert.Equal(-1, Form.ShcVersionToOpenIndex)
