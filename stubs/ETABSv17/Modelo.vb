@@ -460,7 +460,8 @@ Public Class cAnalysisResults
     ''' </summary>
     Public Function JointReact(ByVal Name As String, ByVal ItemTypeElm As eItemTypeElm, ByRef NumberResults As Integer, ByRef Obj() As String, ByRef Elm() As String, ByRef LoadCase() As String, ByRef StepType() As String, ByRef StepNum() As Double, ByRef F1() As Double, ByRef F2() As Double, ByRef F3() As Double, ByRef M1() As Double, ByRef M2() As Double, ByRef M3() As Double) As Integer
         Dim casos As New List(Of String)
-        If M.Bloqueado AndAlso M.Puntos.Contains(Name) Then
+        Dim hayResultados As Boolean = M.Bloqueado AndAlso M.Puntos.Contains(Name)
+        If hayResultados Then
             casos.AddRange(M.Patrones.Where(Function(c) M.SalidaCasos.Contains(c)))
             casos.AddRange(M.Combos.Where(Function(c) M.SalidaCombos.Contains(c)))
         End If
@@ -477,7 +478,7 @@ Public Class cAnalysisResults
         M1 = r.Select(Function(v) v(3)).ToArray()
         M2 = r.Select(Function(v) v(4)).ToArray()
         M3 = r.Select(Function(v) v(5)).ToArray()
-        Return If(M.Bloqueado AndAlso M.Puntos.Contains(Name), 0, 1)
+        Return If(hayResultados, 0, 1)
     End Function
 End Class
 
