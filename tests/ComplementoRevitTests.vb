@@ -170,16 +170,19 @@ Public Class ComplementoRevitTests
 
     <Fact>
     Public Sub ElBotonDeInformacionMuestraLaDescripcion()
-        Dim texto As String = Nothing
+        Dim texto As String = Nothing, fondos As Boolean
         Ejecutar(Sub(f)
+                     fondos = f.pbBackGround.Image IsNot Nothing
                      ConDialogo(Of frmInfo)(Sub() f.ImagbtInfo.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ImagbtInfo, {EventArgs.Empty}),
                                             Sub(i)
                                                 texto = i.Label1.Text
+                                                fondos = fondos AndAlso i.pbBG.Image IsNot Nothing
                                                 i.btOK.PerformClick()
                                             End Sub)
                      f.btCancel.PerformClick()
                  End Sub)
         Assert.Equal("Complemento que permite exportar hacia Revit los elementos diseñados en Galrevio", texto)
+        Assert.True(fondos)
     End Sub
 
 End Class

@@ -12,7 +12,10 @@ Public Class InstaladorTests
         File.WriteAllText(Path.Combine(Carpeta, "Galrevio.exe"), "")
         File.WriteAllText(Path.Combine(Carpeta, "Galrevio.plg", "ADSK", "Revit_Interop_Galrevio.dll"), "")
         For anio = 2016 To 2020
-            File.Delete(Path.Combine(Addins, anio.ToString, "Galrevio.addin"))
+            Dim manifiesto As String = Path.Combine(Addins, anio.ToString, "Galrevio.addin")
+            Dim anterior As String = If(File.Exists(manifiesto), File.ReadAllText(manifiesto), Nothing)
+            File.Delete(manifiesto)
+            Restaurar.Add(Sub() If anterior Is Nothing Then File.Delete(manifiesto) Else File.WriteAllText(manifiesto, anterior))
         Next
         FijarArgumentos(GetType(Instalar_Revit_Interop_Galrevio.MainForm).Assembly)
     End Sub
