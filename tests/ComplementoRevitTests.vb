@@ -155,6 +155,8 @@ Public Class ComplementoRevitTests
                      f.OpenGalrevioCIMA.PerformClick()
                      f.btCancel.PerformClick()
                  End Sub)
+        ' Shell no espera al programa que abre: se espera a que el guion escriba su línea.
+        Esperar(Function() File.Exists(recibido) AndAlso File.ReadAllText(recibido).EndsWith(vbLf))
         Assert.Equal("11.3.0 OpenMod:CIMA", File.ReadAllText(recibido).Trim())
     End Sub
 
