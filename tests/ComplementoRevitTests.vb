@@ -115,12 +115,31 @@ Public Class ComplementoRevitTests
         Assert.Contains(String.Join(vbTab, "VIGA", "Viga sección rectangular", Pies(-1000), "0", "0", Pies(1000), "0", "0"), Documento())
     End Sub
 
-    <Fact>
-    Public Sub UnModuloDesconocidoSeAvisaYSigueEsperandoHastaCancelar()
+    <Theory>
+    <InlineData("DEFO")>
+    <InlineData("FLEX")>
+    <InlineData("CORT")>
+    <InlineData("FISU")>
+    Public Sub UnaVigaQueNoSePuedeAlargarSeAvisa(Modulo As String)
+        Dim textos = Mensajes(Sub() Ejecutar(Sub(f)
+                                                 Enviar("sMod=" & Modulo & ";tSecc=SR;Longitud=0;PeraltoTotal=500;AnchoAlma=250")
+                                                 If Modulo = "DEFO" Then Return
+                                                 Esperar(Function() f.gb1.Visible)
+                                                 f.btAcceptIntLongitud.PerformClick()
+                                             End Sub))
+
+        Assert.Equal({"Curve length is too small for Revit's tolerance."}, textos)
+    End Sub
+
+    <Theory>
+    <InlineData("sMod=LMDD")>
+    <InlineData("sMod=CIMA;tCim=XX;LadoLC=2000")>
+    <InlineData("sMod=MURC;TMuro=Contrafuerte;Tacon=No;AltMuro=4000")>
+    Public Sub UnModuloOUnTipoDesconocidoSeAvisaYSigueEsperandoHastaCancelar(Envio As String)
         Dim textos As List(Of String) = Nothing
         Dim resultado = Ejecutar(Sub(f)
                                      textos = Mensajes(Sub()
-                                                           Enviar("sMod=LMDD;tMod=MÓDULO DE LOSAS")
+                                                           Enviar(Envio & ";tMod=MÓDULO DE LOSAS")
                                                            Esperar(Function() CStr(Registry.GetValue(Comandos, "Action", Nothing)) = "Received" AndAlso f.tiCheckData.Enabled)
                                                        End Sub)
                                      Assert.True(f.Visible)
@@ -144,11 +163,13 @@ Public Class ComplementoRevitTests
     <Fact>
     Public Sub ElMenuAbreGalrevioConLaVersionMasAlta()
         Dim recibido As String = Path.Combine(Carpeta, "recibido.txt")
-        For Each version In {"10.0.0", "11.3.0"}
-            Dim exe As String = Path.Combine(Carpeta, version & ".sh")
+        Directory.CreateDirectory(Path.Combine(Carpeta, "Archivos de programa"))
+        ' Sin versión, "Archivos": el programa que abriría la ruta con espacios si no fuera entre comillas.
+        For Each version In {"", "10.0.0", "11.3.0"}
+            Dim exe As String = If(version = "", Path.Combine(Carpeta, "Archivos"), Path.Combine(Carpeta, "Archivos de programa", version & ".sh"))
             File.WriteAllText(exe, "#!/bin/sh" & vbLf & "echo """ & version & " $1"" > " & recibido & vbLf)
-            Process.Start("chmod", "+x " & exe).WaitForExit()
-            Restaurar.Add(FijarValor(Versiones, version, exe))
+            Process.Start("chmod", "+x """ & exe & """").WaitForExit()
+            If version <> "" Then Restaurar.Add(FijarValor(Versiones, version, exe))
         Next
 
         Ejecutar(Sub(f)

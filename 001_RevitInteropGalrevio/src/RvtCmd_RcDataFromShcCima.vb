@@ -147,6 +147,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ''Cargar el proyecto 
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
     End Sub
 
@@ -233,6 +234,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ''Cargar el proyecto 
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
 
     End Sub
@@ -328,6 +330,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ''Cargar el proyecto 
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
 
     End Sub
@@ -429,6 +432,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ''Cargar el proyecto 
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
 
     End Sub
@@ -535,6 +539,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ''Cargar el proyecto 
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
 
     End Sub
@@ -643,12 +648,14 @@ Public Class RvtCmd_RcDataFromShcCima
         ''Cargar el proyecto 
         '''''''''''''''''''''''
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
         ' OpenAndActivateDocument made the copied project the active document, so doc here is the
         ' copy opened above, not the project the command started from.
         Dim uiapp As Autodesk.Revit.UI.UIApplication = commandData.Application
         Dim uidoc As Autodesk.Revit.UI.UIDocument = uiapp.ActiveUIDocument
         Dim doc As Autodesk.Revit.DB.Document = uidoc.Document
+        Dim t As Transaction = Nothing
 
         Try
 
@@ -685,7 +692,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
                 ' Each beam gets its own transaction. Beams already committed keep their new
                 ' length if a later one throws.
-                Dim t As New Transaction(doc, "Modify Beam Length")
+                t = New Transaction(doc, "Modify Beam Length")
 
                 t.Start()
 
@@ -696,7 +703,10 @@ Public Class RvtCmd_RcDataFromShcCima
             Next
 
         Catch ex As Exception
-
+            ' The error is shown to the user, as the other failures are, and a transaction that
+            ' the failure left started is rolled back.
+            If t IsNot Nothing AndAlso t.HasStarted() AndAlso Not t.HasEnded() Then t.RollBack()
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -798,10 +808,12 @@ Public Class RvtCmd_RcDataFromShcCima
         ''Cargar el proyecto 
         '''''''''''''''''''''''
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
         Dim uiapp As Autodesk.Revit.UI.UIApplication = commandData.Application
         Dim uidoc As Autodesk.Revit.UI.UIDocument = uiapp.ActiveUIDocument
         Dim doc As Autodesk.Revit.DB.Document = uidoc.Document
+        Dim t As Transaction = Nothing
 
         Try
 
@@ -828,7 +840,7 @@ Public Class RvtCmd_RcDataFromShcCima
                 Dim primePC As XYZ = New XYZ(1 * GalreVioMod.Flex.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
-                Dim t As New Transaction(doc, "Modify Beam Length")
+                t = New Transaction(doc, "Modify Beam Length")
 
                 t.Start()
 
@@ -839,7 +851,8 @@ Public Class RvtCmd_RcDataFromShcCima
             Next
 
         Catch ex As Exception
-
+            If t IsNot Nothing AndAlso t.HasStarted() AndAlso Not t.HasEnded() Then t.RollBack()
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -940,10 +953,12 @@ Public Class RvtCmd_RcDataFromShcCima
         ''Cargar el proyecto 
         '''''''''''''''''''''''
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
         Dim uiapp As Autodesk.Revit.UI.UIApplication = commandData.Application
         Dim uidoc As Autodesk.Revit.UI.UIDocument = uiapp.ActiveUIDocument
         Dim doc As Autodesk.Revit.DB.Document = uidoc.Document
+        Dim t As Transaction = Nothing
 
         Try
 
@@ -970,7 +985,7 @@ Public Class RvtCmd_RcDataFromShcCima
                 Dim primePC As XYZ = New XYZ(1 * GalreVioMod.Cort.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
-                Dim t As New Transaction(doc, "Modify Beam Length")
+                t = New Transaction(doc, "Modify Beam Length")
 
                 t.Start()
 
@@ -981,7 +996,8 @@ Public Class RvtCmd_RcDataFromShcCima
             Next
 
         Catch ex As Exception
-
+            If t IsNot Nothing AndAlso t.HasStarted() AndAlso Not t.HasEnded() Then t.RollBack()
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -1082,11 +1098,13 @@ Public Class RvtCmd_RcDataFromShcCima
         ''Cargar el proyecto 
         '''''''''''''''''''''''
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
 
         Dim uiapp As Autodesk.Revit.UI.UIApplication = commandData.Application
         Dim uidoc As Autodesk.Revit.UI.UIDocument = uiapp.ActiveUIDocument
         Dim doc As Autodesk.Revit.DB.Document = uidoc.Document
+        Dim t As Transaction = Nothing
 
         Try
 
@@ -1113,7 +1131,7 @@ Public Class RvtCmd_RcDataFromShcCima
                 Dim primePC As XYZ = New XYZ(1 * GalreVioMod.Fisu.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
-                Dim t As New Transaction(doc, "Modify Beam Length")
+                t = New Transaction(doc, "Modify Beam Length")
 
                 t.Start()
 
@@ -1124,7 +1142,8 @@ Public Class RvtCmd_RcDataFromShcCima
             Next
 
         Catch ex As Exception
-
+            If t IsNot Nothing AndAlso t.HasStarted() AndAlso Not t.HasEnded() Then t.RollBack()
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -1197,6 +1216,7 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ''Cargar el proyecto 
         familyDoc.LoadFamily(doc_cp, New FamilyOption())
+        familyDoc.Close(False)
 
         Dim uiapp As Autodesk.Revit.UI.UIApplication = commandData.Application
         Dim uidoc As Autodesk.Revit.UI.UIDocument = uiapp.ActiveUIDocument

@@ -221,7 +221,7 @@ Public Class frmRcvdData
 
 
     ''' <summary>
-    ''' Parametro is appended after a space to the executable path, e.g. "OpenMod:CIMA"; an empty
+    ''' Parametro is appended after a space to the quoted executable path, e.g. "OpenMod:CIMA"; an empty
     ''' string starts the main window. VersionIndex is -1 when GetShcInstalledVersions found no
     ''' version.
     ''' </summary>
@@ -241,7 +241,7 @@ Public Class frmRcvdData
         If File.Exists(ShcInstalledVersionsPath(VersionIndex)) Then
             ' The file is checked again here, because it can disappear after the registry scan
             ' done at load.
-            Call Shell(ShcInstalledVersionsPath(VersionIndex) + " " & Parametro, AppWinStyle.NormalFocus, True, 0)
+            Call Shell("""" + ShcInstalledVersionsPath(VersionIndex) + """ " & Parametro, AppWinStyle.NormalFocus, True, 0)
         Else
             MsgBox("La acción no se puede completar porque no se encuentra el archivo especificado" +
                    vbCr +
@@ -348,6 +348,9 @@ Public Class frmRcvdData
 
                     If Registry.GetValue(regKey, "tCim", Nothing) = "EE" Then
                         GalreVioMod.WorkMod.ModelName = "cimaee"
+                    ElseIf Registry.GetValue(regKey, "tCim", Nothing) <> "CC" And Registry.GetValue(regKey, "tCim", Nothing) <> "EB" Then
+                        'CIMENTACIÓN NO COMPATIBLE
+                        compatible = False
                     End If
 
                     If Registry.GetValue(regKey, "tCim", Nothing) = "CC" Then
@@ -388,6 +391,8 @@ Public Class frmRcvdData
                             GalreVioMod.murc.Tacon = False
                             GalreVioMod.WorkMod.ModelName = "murcvst"
                             GalreVioMod.murc.FamilyName = "Muro de contención en voladizo sin tacón"
+                        Else
+                            compatible = False
                         End If
                     ElseIf Registry.GetValue(regKey, "TMuro", Nothing) = "Gravedad" Then
                         GalreVioMod.murc.MVoladizo = False
@@ -399,7 +404,11 @@ Public Class frmRcvdData
                             GalreVioMod.murc.Tacon = False
                             GalreVioMod.WorkMod.ModelName = "murcgst"
                             GalreVioMod.murc.FamilyName = "Muro de contención de gravedad sin tacón"
+                        Else
+                            compatible = False
                         End If
+                    Else
+                        compatible = False
                     End If
 
                     GalreVioMod.murc.AltMuro = Registry.GetValue(regKey, "AltMuro", Nothing)
@@ -665,14 +674,17 @@ Public Class frmRcvdData
     Private Sub ImagbtInfo_Click(sender As Object, e As EventArgs) Handles ImagbtInfo.Click
         Dim OpenInfo As New frmInfo
         ' The timer is stopped while the modal info form is open. ShowDialog still pumps messages,
-        ' and a payload arriving then would otherwise be processed behind it.
+        ' and a payload arriving then would otherwise be processed behind it. It is started again
+        ' only if it was running, so the length panel keeps the payload it is editing.
+        Dim Polling As Boolean = tiCheckData.Enabled
         tiCheckData.Stop()
         ImagWaiting.Visible = False
         lbInfo.Visible = False
         OpenInfo.ShowDialog()
+        OpenInfo.Dispose()
         lbInfo.Visible = True
         ImagWaiting.Visible = True
-        tiCheckData.Start()
+        If Polling Then tiCheckData.Start()
     End Sub
 
 #End Region

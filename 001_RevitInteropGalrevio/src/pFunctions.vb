@@ -13,9 +13,11 @@ Public Class pFunctions
         GalreVioMod.WorkMod.tMod = Nothing
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             frm.Close()
+            frm.Dispose()
             Return True
         Else
             frm.Close()
+            frm.Dispose()
             Return False
         End If
     End Function

@@ -58,6 +58,8 @@ Namespace DB
             End Get
             Set(value As Double)
                 ExigirTransaccion(Documento)
+                Dim anterior As Double = _cota
+                Documento.Transaccion.Deshacer.Add(Sub() _cota = anterior)
                 _cota = value
             End Set
         End Property
@@ -86,6 +88,8 @@ Namespace DB
             End Get
             Set(value As Curve)
                 Element.ExigirTransaccion(Documento)
+                Dim anterior As Curve = _curva
+                Documento.Transaccion.Deshacer.Add(Sub() _curva = anterior)
                 _curva = value
             End Set
         End Property
@@ -116,7 +120,9 @@ Namespace DB
     Public Class Line
         Inherits Curve
 
+        ''' <summary>Como en Revit, una línea más corta que la tolerancia de curvas cortas (1/256 pies) no se crea.</summary>
         Public Shared Function CreateBound(endpoint1 As XYZ, endpoint2 As XYZ) As Line
+            If Math.Sqrt((endpoint2.X - endpoint1.X) ^ 2 + (endpoint2.Y - endpoint1.Y) ^ 2 + (endpoint2.Z - endpoint1.Z) ^ 2) < 1 / 256 Then Throw New ArgumentException("Curve length is too small for Revit's tolerance.")
             Return New Line With {.Inicio = endpoint1, .Fin = endpoint2}
         End Function
     End Class
@@ -144,12 +150,17 @@ Namespace DB
         Public Sub [Set](familyParameter As FamilyParameter, value As Double)
             If familyParameter Is Nothing Then Throw New ArgumentNullException(NameOf(familyParameter))
             Element.ExigirTransaccion(Documento)
-            Documento.FamiliaEditada.Valores(familyParameter.Nombre) = value
+            Dim valores = Documento.FamiliaEditada.Valores, anterior As Double = valores(familyParameter.Nombre)
+            Documento.Transaccion.Deshacer.Add(Sub() valores(familyParameter.Nombre) = anterior)
+            valores(familyParameter.Nombre) = value
         End Sub
     End Class
 
     Public Class Transaction
         Private ReadOnly Documento As Document
+        Private Iniciada, Terminada As Boolean
+        ''' <summary>Lo que devuelve cada cambio hecho en la transacción a su valor anterior.</summary>
+        Friend ReadOnly Deshacer As New List(Of Action)
 
         Public Sub New(document As Document, name As String)
             Documento = document
@@ -158,12 +169,31 @@ Namespace DB
         Public Sub Start()
             If Documento.Transaccion IsNot Nothing Then Throw New InvalidOperationException("Ya hay una transacción iniciada en el documento.")
             Documento.Transaccion = Me
+            Iniciada = True
         End Sub
 
         Public Sub Commit()
             If Documento.Transaccion IsNot Me Then Throw New InvalidOperationException("La transacción no se ha iniciado.")
             Documento.Transaccion = Nothing
+            Terminada = True
         End Sub
+
+        ''' <summary>Deshace los cambios de la transacción, del último al primero, y la termina.</summary>
+        Public Sub RollBack()
+            If Documento.Transaccion IsNot Me Then Throw New InvalidOperationException("La transacción no se ha iniciado.")
+            Deshacer.Reverse()
+            Deshacer.ForEach(Sub(d) d())
+            Documento.Transaccion = Nothing
+            Terminada = True
+        End Sub
+
+        Public Function HasStarted() As Boolean
+            Return Iniciada
+        End Function
+
+        Public Function HasEnded() As Boolean
+            Return Terminada
+        End Function
     End Class
 
     Public Class FilteredElementCollector
@@ -239,6 +269,13 @@ Namespace DB
             Dim doc As New Document(loadedFamily.Name)
             doc.FamiliaEditada = New Family With {.Name = loadedFamily.Name, .Documento = doc, .Valores = New Dictionary(Of String, Double)(loadedFamily.Valores)}
             Return doc
+        End Function
+
+        ''' <summary>Cierra el documento, que ya no puede usarse; como en Revit, no con una transacción abierta.</summary>
+        Public Function Close(saveModified As Boolean) As Boolean
+            If Transaccion IsNot Nothing Then Throw New InvalidOperationException("El documento tiene una transacción abierta.")
+            FamiliaEditada = Nothing
+            Return True
         End Function
 
         ''' <summary>
