@@ -55,25 +55,25 @@ Public Class MainForm
             Try
                 IO.Directory.CreateDirectory(addInFolder & i.ToString)
 
-                Dim AddInStreamWriter As Integer = FreeFile()
                 Dim path As String = addInFolder & i.ToString & "\Galrevio.addin"
+                ' Written in UTF-8, the encoding that the header declares.
+                Dim AddInStreamWriter As New IO.StreamWriter(path, False, New System.Text.UTF8Encoding(False))
 
-                FileOpen(AddInStreamWriter, path, OpenMode.Output)
-                PrintLine(AddInStreamWriter, "<?xml version=""1.0"" encoding=""utf-8""?>")
-                PrintLine(AddInStreamWriter, "<RevitAddIns> ")
-                PrintLine(AddInStreamWriter, "  <AddIn Type=""Command"">")
+                AddInStreamWriter.WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+                AddInStreamWriter.WriteLine("<RevitAddIns> ")
+                AddInStreamWriter.WriteLine("  <AddIn Type=""Command"">")
                 ' The values go into the XML unescaped, so none may contain < or &.
-                PrintLine(AddInStreamWriter, "    <Assembly>" & PLGPATH_VALUE & "</Assembly>")
-                PrintLine(AddInStreamWriter, "    <ClientId>" & CLIENTID_VALUE & "</ClientId>")
-                PrintLine(AddInStreamWriter, "    <FullClassName>" & FULLCLASSNAME_VALUE & "</FullClassName>")
-                PrintLine(AddInStreamWriter, "    <Text>" & TEXT_VALUE & "</Text>")
-                PrintLine(AddInStreamWriter, "    <Description>" & DESCRIPTION_VALUE & "</Description>")
-                PrintLine(AddInStreamWriter, "    <VisibilityMode>" & VISIBILITYMODE_VALUE & "</VisibilityMode>")
-                PrintLine(AddInStreamWriter, "    <VendorId>" & VENDORID_VALUE & "</VendorId>")
-                PrintLine(AddInStreamWriter, "    <VendorDescription>" & VENDORDESCRIPTION_VALUE & "</VendorDescription>")
-                PrintLine(AddInStreamWriter, "  </AddIn>")
-                PrintLine(AddInStreamWriter, "</RevitAddIns>")
-                FileClose(AddInStreamWriter)
+                AddInStreamWriter.WriteLine("    <Assembly>" & PLGPATH_VALUE & "</Assembly>")
+                AddInStreamWriter.WriteLine("    <ClientId>" & CLIENTID_VALUE & "</ClientId>")
+                AddInStreamWriter.WriteLine("    <FullClassName>" & FULLCLASSNAME_VALUE & "</FullClassName>")
+                AddInStreamWriter.WriteLine("    <Text>" & TEXT_VALUE & "</Text>")
+                AddInStreamWriter.WriteLine("    <Description>" & DESCRIPTION_VALUE & "</Description>")
+                AddInStreamWriter.WriteLine("    <VisibilityMode>" & VISIBILITYMODE_VALUE & "</VisibilityMode>")
+                AddInStreamWriter.WriteLine("    <VendorId>" & VENDORID_VALUE & "</VendorId>")
+                AddInStreamWriter.WriteLine("    <VendorDescription>" & VENDORDESCRIPTION_VALUE & "</VendorDescription>")
+                AddInStreamWriter.WriteLine("  </AddIn>")
+                AddInStreamWriter.WriteLine("</RevitAddIns>")
+                AddInStreamWriter.Close()
             Catch ex As Exception
                 notError = True
             End Try
