@@ -120,10 +120,14 @@ Public Class PluginEtabsTests
 
     <Fact>
     Public Sub EnviaLasReaccionesAGalrevioYDevuelveElControl()
-        Dim galrevio As String = Path.Combine(Carpeta, "Galrevio.sh")
+        ' "Archivos": el programa que abriría la ruta con espacios si no fuera entre comillas.
+        Dim galrevio As String = Path.Combine(Carpeta, "Archivos de programa", "Galrevio.sh")
         Dim recibido As String = Path.Combine(Carpeta, "recibido.txt")
-        File.WriteAllText(galrevio, "#!/bin/sh" & vbLf & "echo ""$1"" > " & recibido & vbLf)
-        Process.Start("chmod", "+x " & galrevio).WaitForExit()
+        Directory.CreateDirectory(Path.GetDirectoryName(galrevio))
+        For Each exe In {galrevio, Path.Combine(Carpeta, "Archivos")}
+            File.WriteAllText(exe, "#!/bin/sh" & vbLf & "echo ""$1"" > " & recibido & vbLf)
+            Process.Start("chmod", "+x """ & exe & """").WaitForExit()
+        Next
         Restaurar.Add(FijarValor("HKEY_LOCAL_MACHINE\SOFTWARE\GalreVio\InstalledVersions", "11.3.0", galrevio))
         Dim m = Modelo(True)
         Arrancar(m)

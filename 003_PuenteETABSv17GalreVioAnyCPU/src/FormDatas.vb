@@ -62,8 +62,9 @@ Public Class FormDatas
         Else
             If File.Exists(ShcInstalledVersionsPath(ShcVersionToOpenIndex)) Then
                 ' With Wait set to True, Shell blocks until the launched program exits. Only then
-                ' is this form closed.
-                Shell(ShcInstalledVersionsPath(ShcVersionToOpenIndex) & " " & Path, AppWinStyle.NormalFocus, True)
+                ' is this form closed. The program and the file are quoted, as their paths may
+                ' hold spaces.
+                Shell("""" & ShcInstalledVersionsPath(ShcVersionToOpenIndex) & """ """ & Path & """", AppWinStyle.NormalFocus, True)
                 Me.Close()
             Else
                 MsgBox("La acción no se puede completar porque no se encuentra el archivo especificado" & vbCr &
