@@ -85,6 +85,11 @@ Public Class LorroZaTests
         File.WriteAllLines(Datos, {"SCMCONCSIFileCode&3$", "fila sin separador", "SCMCONCSIAppType&tNac$"})
         Using f As New LorroZa.MainForm
             Assert.False(f.LoadData(Datos))
+            ' Sin un recuento, aunque una carga anterior sí lo tuviera.
+            EscribirDatos("ETABS")
+            Assert.True(f.LoadData(Datos))
+            File.WriteAllLines(Datos, File.ReadAllLines(Datos).Where(Function(l) Not l.StartsWith("SCMCONCSIcIntScUnifInf")))
+            Assert.False(f.LoadData(Datos))
         End Using
     End Sub
 
@@ -137,7 +142,7 @@ Public Class LorroZaTests
     <Fact>
     Public Sub EnviaLasReaccionesDeLaBaseYVuelve()
         Dim f = Generar()
-        Dim fichero As String = Path.Combine(Path.GetTempPath(), "CSITOSHC_CYVIVIK")
+        Dim fichero As String = Path.Combine(Path.GetTempPath(), "CSITOSHC_CYVIVIK"), filas As Integer
         File.Delete(fichero)
 
         ConDialogo(Of LorroZa.FormData)(Sub() f.btSendToGalrevio.PerformClick(),
@@ -146,9 +151,15 @@ Public Class LorroZaTests
                                     Assert.Equal(6, d.chlbJoints.CheckedItems.Count)
                                     Assert.Equal(6, d.DataGridView.RowCount)
                                     Assert.True(d.ExportDatas())
+                                    ' Desmarcar el apoyo ya seleccionado también rehace la tabla.
+                                    d.chlbJoints.SelectedIndex = 0
+                                    d.chlbJoints.SetItemChecked(0, False)
+                                    Application.DoEvents()
+                                    filas = d.DataGridView.RowCount
                                     d.btBack.PerformClick()
                                 End Sub)
 
+        Assert.Equal(5, filas)
         Assert.True(f.Visible)
         Dim lineas = File.ReadAllLines(fichero)
         Assert.Equal("Mod&CSITOSHC_CYVIVIK$", lineas(1))

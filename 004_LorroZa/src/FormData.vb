@@ -4,6 +4,7 @@ Public Class FormData
     Dim dPos As Point
     Dim ContCombos As Integer
     Dim BackToMainForm As Boolean = False
+    Dim RebuildQueued As Boolean = False
     Dim PresenttUnits As ETABSv17.eUnits
 
 #Region "DataTable"
@@ -211,6 +212,7 @@ Public Class FormData
         Dim M1() As Double = Nothing
         Dim M2() As Double = Nothing
         Dim M3() As Double = Nothing
+        Dim UnitsSwitched As Boolean = False
 
         ' ContCombos is set to zero even when the table is not rebuilt; that branch also disables
         ' btNext, so the table is never exported with a count that does not match it.
@@ -241,6 +243,7 @@ Public Class FormData
                 ' column headers; the units the model had before are saved just above and put back
                 ' after the loop.
                 MainForm.myCsiModel.SetPresentUnits(ETABSv17.eUnits.kN_m_C)
+                UnitsSwitched = True
                 '-----------------------------------------------------------Llenando Dt
                 Dt.Clear()
                 For i As Integer = 0 To chlbJoints.Items.Count - 1
@@ -266,6 +269,7 @@ Public Class FormData
                 Next
                 '-----------------------------------------------------------Regresando unidades
                 MainForm.myCsiModel.SetPresentUnits(PresenttUnits)
+                UnitsSwitched = False
                 '-----------------------------------------------------------No permitiendo ordenar las columnas
                 For i As Integer = 0 To DataGridView.ColumnCount - 1
                     DataGridView.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -291,8 +295,10 @@ Public Class FormData
                 btNext.Enabled = False
             End If
         Catch ex As Exception
-            ' The error message and the return to MainForm happen only while the form is visible.
+            ' The model gets back its units if the failure came while they were switched. The error
+            ' message and the return to MainForm happen only while the form is visible.
             ' BackToMainForm makes FormClosing skip the prompt to close the model.
+            If UnitsSwitched Then MainForm.myCsiModel.SetPresentUnits(PresenttUnits)
             If Me.Visible Then
                 MsgBox("Error al solicitar datos")
                 MainForm.Location = New Point(Location.X, Location.Y)
@@ -439,6 +445,19 @@ Public Class FormData
         ' Passes Manual = False, so a change in the lists rebuilds the table only when auto-update
         ' is on.
         GetDatas(False)
+    End Sub
+
+    Private Sub chlbCases_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles chlbJoints.ItemCheck, chlbCombos.ItemCheck
+        ' A tick changes no selection, so it rebuilds the table here. ItemCheck fires before the
+        ' mark changes, so the rebuild is queued until it has changed; a run of ticks, as from
+        ' ChekAll, queues a single rebuild.
+        If Not RebuildQueued Then
+            RebuildQueued = True
+            BeginInvoke(New MethodInvoker(Sub()
+                                              RebuildQueued = False
+                                              GetDatas(False)
+                                          End Sub))
+        End If
     End Sub
 
     Private Sub FormData_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

@@ -213,6 +213,14 @@ Partial Public Class MainForm
 
 
         End If
+        ' Each repaint creates its own brushes, pens, font and format, so each one frees them.
+        Cb.Dispose()
+        CbAcot.Dispose()
+        Cp.Dispose()
+        CpAcot.Dispose()
+        CpAcotF.Dispose()
+        font_MuroESTILO.Dispose()
+        Verticalstring.Dispose()
     End Sub
 
     ''' <summary>

@@ -77,8 +77,9 @@ Partial Public Class MainForm
                 End Try
                 ' The model is saved before any geometry so that it has a file path. Analysis
                 ' below runs only when saving is on. A failure to create the folder is swallowed
-                ' and shows up only in Save's return code.
+                ' and shows up in Save's return code, which is reported to the user.
                 Ret = myCsiModel.File.Save(edModelPath.Text & Path.DirectorySeparatorChar & edModelName.Text)
+                If Ret <> 0 Then MsgBox("No se pudo guardar el modelo en " & edModelPath.Text & vbCr & vbCr & "El modelo no se podrá calcular hasta que se guarde", MsgBoxStyle.Exclamation, "Guardar modelo")
             End If
             RefreshAndWait()
             '================================================
@@ -455,7 +456,11 @@ Partial Public Class MainForm
 
                 If MsgBox("¿Desea generar un nuevo modelo en " & CSIProgramName & "?", MsgBoxStyle.YesNo, "Error al actualizar el modelo generado en " & CSIProgramName) = MsgBoxResult.Yes Then
                     CSIProgramINI()
-                    CSIProgramDES()
+                    ' A regeneration that fails again is closed and reported like a first one.
+                    If Not CSIProgramDES() Then
+                        CSIProgramFIN()
+                        MsgBox("Ocurrió un error generando el modelo en " & CSIProgramName)
+                    End If
                 End If
 
             Else
@@ -595,6 +600,8 @@ Partial Public Class MainForm
             End If
         Catch ex As Exception
             Try
+                ' The processing view is left if the failure came during the analysis.
+                ProcesandoModelo(False)
                 MsgBox("Error al solicitar datos")
                 Me.Show()
             Catch ex2 As Exception
@@ -620,7 +627,7 @@ Partial Public Class MainForm
         Texto = sender.text
 
         'Si se ha introducido un separador de decimales lo gestiona para no permitir mas de uno
-        If Texto.Contains(CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator) Then
+        If Texto.Contains(CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator) Then
 
             'Si es un número o retroceso lo permite
             If IsNumeric(e.KeyChar) Or e.KeyChar = ChrW(Keys.Back) Then e.Handled = False
@@ -633,7 +640,7 @@ Partial Public Class MainForm
 
                 ' Both '.' and ',' become the culture separator, so the later Double conversion
                 ' parses in the current culture.
-                If e.KeyChar = "," Or e.KeyChar = "." Then e.KeyChar = CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator
+                If e.KeyChar = "," Or e.KeyChar = "." Then e.KeyChar = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
 
             End If
 

@@ -55,7 +55,7 @@ Partial Public Class MainForm
         ' Text sits 10 px below the centred image; for example, a form height of 600 and an image
         ' height of 100 give an image top of 250 and a text top of 360.
         lbPrcModelInfo.Top = CInt((Me.Height - ImagLoading.Height) / 2 + ImagLoading.Height + 10)
-        lbPrcModelInfo.Left = 360
+        lbPrcModelInfo.Left = CInt((Me.Width - lbPrcModelInfo.Width) / 2)
         lbRunModelInfo.Top = CInt((Me.Height - ImagLoading.Height) / 2 + ImagLoading.Height + lbPrcModelInfo.Height + 10)
         lbRunModelInfo.Left = CInt((Me.Width - lbRunModelInfo.Width) / 2)
 

@@ -37,6 +37,12 @@ Partial Public Class MainForm
             Dim PrSismo_H_Actual, PrSismo_P_Actual As Double
 
 
+            ' The point arrays of an earlier load are dropped, so a count tag missing from this
+            ' file fails the load instead of refilling them from another block's rows.
+            Erase EspVariablePantalla_H, EspVariablePantalla_P, PrTerrTrasdos_H, PrTerrTrasdos_P, PrTerrIntrados_H, PrTerrIntrados_P,
+                  PrAguaTrasdos_H, PrAguaTrasdos_P, PrAguaIntrados_H, PrAguaIntrados_P, PrScLin_H, PrScLin_P,
+                  PrScUnifFin_H, PrScUnifFin_P, PrScUnifInf_H, PrScUnifInf_P, PrSismo_H, PrSismo_P
+
             'Leemos el texto y lo almacenamos en Datos()
             Do
                 line = FileStreamGlobalData.ReadLine
@@ -311,9 +317,8 @@ Partial Public Class MainForm
             Next
             ' RowInicio is shared by every block, so each pair loop must run directly after its
             ' own count scan. Moving another count scan between them would make the pair loop read
-            ' the wrong rows. If a count tag is missing, the arrays and RowInicio keep their
-            ' earlier values. If that array was never allocated, .Length throws and the load
-            ' returns False.
+            ' the wrong rows. If a count tag is missing, its array was erased at the start, so
+            ' .Length throws and the load returns False.
             For i = 0 To Datos.Count - 1
                 'cIntTerrTrasdos*******************************
                 Try
