@@ -158,7 +158,7 @@ Namespace DB
 
     Public Class Transaction
         Private ReadOnly Documento As Document
-        Private Iniciada, Terminada As Boolean
+        Private Iniciada As Boolean
         ''' <summary>Lo que devuelve cada cambio hecho en la transacción a su valor anterior.</summary>
         Friend ReadOnly Deshacer As New List(Of Action)
 
@@ -175,7 +175,6 @@ Namespace DB
         Public Sub Commit()
             If Documento.Transaccion IsNot Me Then Throw New InvalidOperationException("La transacción no se ha iniciado.")
             Documento.Transaccion = Nothing
-            Terminada = True
         End Sub
 
         ''' <summary>Deshace los cambios de la transacción, del último al primero, y la termina.</summary>
@@ -184,15 +183,15 @@ Namespace DB
             Deshacer.Reverse()
             Deshacer.ForEach(Sub(d) d())
             Documento.Transaccion = Nothing
-            Terminada = True
         End Sub
 
         Public Function HasStarted() As Boolean
             Return Iniciada
         End Function
 
+        ''' <summary>Terminada es iniciada y ya no abierta en su documento (confirmada o deshecha).</summary>
         Public Function HasEnded() As Boolean
-            Return Terminada
+            Return Iniciada AndAlso Documento.Transaccion IsNot Me
         End Function
     End Class
 
