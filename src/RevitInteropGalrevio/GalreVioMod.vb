@@ -102,7 +102,7 @@ Public Structure GalreVioMod
         Public Shared AnchoAla As Double
         Public Shared PeraltoTotal As Double
         Public Shared PeraltoAla As Double
-        Public Shared SecctionType As String
+        Public Shared SectionType As String
         Public Shared Longitud As Double
 
     End Structure
@@ -117,7 +117,7 @@ Public Structure GalreVioMod
         Public Shared AnchoAla As Double
         Public Shared PeraltoTotal As Double
         Public Shared PeraltoAla As Double
-        Public Shared SecctionType As String
+        Public Shared SectionType As String
         Public Shared Longitud As Double
 
     End Structure
@@ -128,7 +128,7 @@ Public Structure GalreVioMod
         Public Shared AnchoAla As Double
         Public Shared PeraltoTotal As Double
         Public Shared PeraltoAla As Double
-        Public Shared SecctionType As String
+        Public Shared SectionType As String
         Public Shared Longitud As Double
 
     End Structure
@@ -139,7 +139,7 @@ Public Structure GalreVioMod
         Public Shared AnchoAla As Double
         Public Shared PeraltoTotal As Double
         Public Shared PeraltoAla As Double
-        Public Shared SecctionType As String
+        Public Shared SectionType As String
         Public Shared Longitud As Double
 
     End Structure

@@ -34,30 +34,30 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ' Mode codes are compared as exact strings.
         If GalreVioMod.WorkMod.sMod = "MPIL" Then
-            CreateMPilProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateMPilProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         ElseIf GalreVioMod.WorkMod.sMod = "CIMA" Then
-            CreateCimaProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateCimaProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         ElseIf GalreVioMod.WorkMod.sMod = "CIMC" Then
-            CreateCimcProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateCimcProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         ElseIf GalreVioMod.WorkMod.sMod = "MURC" Then
             ' Both wall kinds share the MURC code. MVoladizo selects the cantilever template over
             ' the gravity one, and both read their sizes from murc.
             If GalreVioMod.murc.MVoladizo = True Then
-                CreateMConVolProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+                CreateMConVolProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
             Else
-                CreateMConGraProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+                CreateMConGraProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
             End If
         ElseIf GalreVioMod.WorkMod.sMod = "DEFO" Then
-            CreateBeamDefoProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateBeamDefoProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
 
         ElseIf GalreVioMod.WorkMod.sMod = "FLEX" Then
-            CreateBeamFlexProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateBeamFlexProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         ElseIf GalreVioMod.WorkMod.sMod = "CORT" Then
-            CreateBeamCortProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateBeamCortProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         ElseIf GalreVioMod.WorkMod.sMod = "FISU" Then
-            CreateBeamFisuProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateBeamFisuProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         ElseIf GalreVioMod.WorkMod.sMod = "FCOM" Then
-            CreateColumnProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, ".shcrv")
+            CreateColumnProy(commandData, pFunctions.GetRvtCommandPath, GalreVioMod.WorkMod.ModelName, GalreVioMod.WorkMod.ModelDocExt)
         Else
             Execute = Result.Cancelled
             Exit Function
@@ -85,7 +85,6 @@ Public Class RvtCmd_RcDataFromShcCima
 
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         ' Ticks give each run its own temporary folder, so an earlier copy is not picked up by a
         ' later import.
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
@@ -109,13 +108,13 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim doc_cp As Autodesk.Revit.DB.Document = commandData.Application.OpenAndActivateDocument(ModelCopyDocPath).Document
 
         '' Buscar una familia del archivo
-        Dim collector4 As New FilteredElementCollector(doc_cp)
-        collector4.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.mpil.FamilyName
         Dim familyDoc As Document = Nothing
         ' The first Family whose name equals searchFamily is opened for editing and the rest are
         ' ignored. EditFamily needs no transaction open on doc_cp, which holds at this point.
-        For Each element As Element In collector4
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -138,9 +137,9 @@ Public Class RvtCmd_RcDataFromShcCima
         ' Parameter changes are made inside a transaction on the family document, not on doc_cp.
         Dim tx As New Transaction(familyDoc, "ChangeParameters")
         tx.Start()
-        familyDoc.FamilyManager.Set(ParamBT, Convert.ToDouble(GalreVioMod.mpil.LongitudBT / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParamST, Convert.ToDouble(GalreVioMod.mpil.LongitudST / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParamD, Convert.ToDouble(GalreVioMod.mpil.Diametro / FactorDeConversion))
+        familyDoc.FamilyManager.Set(ParamBT, GalreVioMod.mpil.LongitudBT / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamST, GalreVioMod.mpil.LongitudST / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamD, GalreVioMod.mpil.Diametro / FactorDeConversion)
         ' Commit before LoadFamily. The family document must have no open transaction when it is
         ' loaded, and only committed values are carried into doc_cp.
         tx.Commit()
@@ -170,7 +169,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -192,11 +190,11 @@ Public Class RvtCmd_RcDataFromShcCima
 
 
         '' Buscar una familia del archivo
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.cima.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -211,24 +209,24 @@ Public Class RvtCmd_RcDataFromShcCima
 
         ' Plate and pedestal sides, plate depth, and the two depth lengths are all converted from
         ' millimetres.
-        Dim Paramuno As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Plato")
-        Dim Paramdos As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Plato")
-        Dim Paramtres As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Pedestal")
-        Dim ParamCuatro As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Pedestal")
+        Dim ParamLC As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Plato")
+        Dim ParamBC As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Plato")
+        Dim ParamLP As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Pedestal")
+        Dim ParamBP As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Pedestal")
 
-        Dim ParamCinco As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto del Plato")
-        Dim ParamSeis As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Profundidad de Cimentación")
-        Dim ParamSiete As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Distancia sobre terreno")
+        Dim ParamPB As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto del Plato")
+        Dim ParamBT As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Profundidad de Cimentación")
+        Dim ParamST As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Distancia sobre terreno")
 
         Dim tx As New Transaction(familyDoc, "ChangeParameters")
         tx.Start()
-        familyDoc.FamilyManager.Set(Paramuno, Convert.ToDouble(GalreVioMod.cima.LadoLC / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Paramdos, Convert.ToDouble(GalreVioMod.cima.LadoBC / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Paramtres, Convert.ToDouble(GalreVioMod.cima.LadoLP / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParamCuatro, Convert.ToDouble(GalreVioMod.cima.LadoBP / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParamCinco, Convert.ToDouble(GalreVioMod.cima.PeraltoB / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParamSeis, Convert.ToDouble(GalreVioMod.cima.LongitudBT / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParamSiete, Convert.ToDouble(GalreVioMod.cima.LongitudST / FactorDeConversion))
+        familyDoc.FamilyManager.Set(ParamLC, GalreVioMod.cima.LadoLC / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBC, GalreVioMod.cima.LadoBC / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamLP, GalreVioMod.cima.LadoLP / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBP, GalreVioMod.cima.LadoBP / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamPB, GalreVioMod.cima.PeraltoB / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBT, GalreVioMod.cima.LongitudBT / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamST, GalreVioMod.cima.LongitudST / FactorDeConversion)
         tx.Commit()
 
 
@@ -259,7 +257,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -280,11 +277,11 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim doc_cp As Autodesk.Revit.DB.Document = commandData.Application.OpenAndActivateDocument(ModelCopyDocPath).Document
 
         '' Buscar una familia del archivo
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.cimc.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -297,35 +294,35 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
 
-        Dim ParaCp As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Plato")
-        Dim ParaCb As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Plato")
-        Dim ParaPL1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Pedestal P1")
-        Dim ParaPb1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Pedestal P1")
-        Dim ParaPL2 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Pedestal P2")
-        Dim ParaPb2 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Pedestal P2")
-        Dim ParaL1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("L1")
-        Dim ParaL3 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("L3")
-        Dim Paramb1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("B1")
-        Dim Paramb3 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("B3")
-        Dim ParaPe As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto del Plato")
-        Dim Pd1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Profundidad de Cimentación")
-        Dim Pd2 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Distancia sobre terreno")
+        Dim ParamLC As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Plato")
+        Dim ParamBC As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Plato")
+        Dim ParamLP1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Pedestal P1")
+        Dim ParamBP1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Pedestal P1")
+        Dim ParamLP2 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado L del Pedestal P2")
+        Dim ParamBP2 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Lado B del Pedestal P2")
+        Dim ParamL1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("L1")
+        Dim ParamL3 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("L3")
+        Dim ParamB1 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("B1")
+        Dim ParamB3 As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("B3")
+        Dim ParamPB As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto del Plato")
+        Dim ParamBT As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Profundidad de Cimentación")
+        Dim ParamST As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Distancia sobre terreno")
 
         Dim tx As New Transaction(familyDoc, "ChangeParameters")
         tx.Start()
-        familyDoc.FamilyManager.Set(ParaCp, Convert.ToDouble(GalreVioMod.cimc.LadoLC / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaCb, Convert.ToDouble(GalreVioMod.cimc.LadoBC / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaPL1, Convert.ToDouble(GalreVioMod.cimc.LadoLP1 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaPb1, Convert.ToDouble(GalreVioMod.cimc.LadoBP1 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaPL2, Convert.ToDouble(GalreVioMod.cimc.LadoLP2 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaPb2, Convert.ToDouble(GalreVioMod.cimc.LadoBP2 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaL1, Convert.ToDouble(GalreVioMod.cimc.L1 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaL3, Convert.ToDouble(GalreVioMod.cimc.L3 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Paramb1, Convert.ToDouble(GalreVioMod.cimc.B1 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Paramb3, Convert.ToDouble(GalreVioMod.cimc.B3 / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Pd1, Convert.ToDouble(GalreVioMod.cimc.LongitudBT / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Pd2, Convert.ToDouble(GalreVioMod.cimc.LongitudST / FactorDeConversion))
-        familyDoc.FamilyManager.Set(ParaPe, Convert.ToDouble(GalreVioMod.cimc.PeraltoB / FactorDeConversion))
+        familyDoc.FamilyManager.Set(ParamLC, GalreVioMod.cimc.LadoLC / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBC, GalreVioMod.cimc.LadoBC / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamLP1, GalreVioMod.cimc.LadoLP1 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBP1, GalreVioMod.cimc.LadoBP1 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamLP2, GalreVioMod.cimc.LadoLP2 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBP2, GalreVioMod.cimc.LadoBP2 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamL1, GalreVioMod.cimc.L1 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamL3, GalreVioMod.cimc.L3 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamB1, GalreVioMod.cimc.B1 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamB3, GalreVioMod.cimc.B3 / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamBT, GalreVioMod.cimc.LongitudBT / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamST, GalreVioMod.cimc.LongitudST / FactorDeConversion)
+        familyDoc.FamilyManager.Set(ParamPB, GalreVioMod.cimc.PeraltoB / FactorDeConversion)
         tx.Commit()
 
         ''Cargar el proyecto 
@@ -354,7 +351,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -375,11 +371,11 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim doc_cp As Autodesk.Revit.DB.Document = commandData.Application.OpenAndActivateDocument(ModelCopyDocPath).Document
 
         '' Buscar una familia del archivo
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.murc.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -414,17 +410,17 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim tx As New Transaction(familyDoc, "ChangeParameters")
         tx.Start()
 
-        familyDoc.FamilyManager.Set(H, Convert.ToDouble(GalreVioMod.murc.AltMuro / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsBa, Convert.ToDouble(GalreVioMod.murc.EspBase / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Lpun, Convert.ToDouble(GalreVioMod.murc.LongPunta / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Lbas, Convert.ToDouble(GalreVioMod.murc.LongBase / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsBP, Convert.ToDouble(GalreVioMod.murc.EspBotPantalla / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsTP, Convert.ToDouble(GalreVioMod.murc.EspTopPantalla / FactorDeConversion))
-        familyDoc.FamilyManager.Set(LTot, Convert.ToDouble(GalreVioMod.murc.LongMuro / FactorDeConversion))
+        familyDoc.FamilyManager.Set(H, GalreVioMod.murc.AltMuro / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsBa, GalreVioMod.murc.EspBase / FactorDeConversion)
+        familyDoc.FamilyManager.Set(Lpun, GalreVioMod.murc.LongPunta / FactorDeConversion)
+        familyDoc.FamilyManager.Set(Lbas, GalreVioMod.murc.LongBase / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsBP, GalreVioMod.murc.EspBotPantalla / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsTP, GalreVioMod.murc.EspTopPantalla / FactorDeConversion)
+        familyDoc.FamilyManager.Set(LTot, GalreVioMod.murc.LongMuro / FactorDeConversion)
         If GalreVioMod.murc.Tacon Then
-            familyDoc.FamilyManager.Set(AlTa, Convert.ToDouble(GalreVioMod.murc.AltTacon / FactorDeConversion))
-            familyDoc.FamilyManager.Set(EsTa, Convert.ToDouble(GalreVioMod.murc.EspTacon / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PosiTa, Convert.ToDouble(GalreVioMod.murc.PosTacon / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AlTa, GalreVioMod.murc.AltTacon / FactorDeConversion)
+            familyDoc.FamilyManager.Set(EsTa, GalreVioMod.murc.EspTacon / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PosiTa, GalreVioMod.murc.PosTacon / FactorDeConversion)
 
         End If
 
@@ -456,7 +452,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -478,11 +473,11 @@ Public Class RvtCmd_RcDataFromShcCima
 
 
         '' Buscar una familia del archivo
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.murc.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -517,21 +512,21 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim tx As New Transaction(familyDoc, "ChangeParameters")
         tx.Start()
 
-        familyDoc.FamilyManager.Set(H, Convert.ToDouble(GalreVioMod.murc.AltMuro / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsBa, Convert.ToDouble(GalreVioMod.murc.EspBase / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Lpun, Convert.ToDouble(GalreVioMod.murc.LongPunta / FactorDeConversion))
-        familyDoc.FamilyManager.Set(Lbas, Convert.ToDouble(GalreVioMod.murc.LongBase / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsBP, Convert.ToDouble(GalreVioMod.murc.EspBotPantalla / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsTP, Convert.ToDouble(GalreVioMod.murc.EspTopPantalla / FactorDeConversion))
-        familyDoc.FamilyManager.Set(LTot, Convert.ToDouble(GalreVioMod.murc.LongMuro / FactorDeConversion))
-        familyDoc.FamilyManager.Set(EsPu, Convert.ToDouble(GalreVioMod.murc.EspPunta / FactorDeConversion))
+        familyDoc.FamilyManager.Set(H, GalreVioMod.murc.AltMuro / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsBa, GalreVioMod.murc.EspBase / FactorDeConversion)
+        familyDoc.FamilyManager.Set(Lpun, GalreVioMod.murc.LongPunta / FactorDeConversion)
+        familyDoc.FamilyManager.Set(Lbas, GalreVioMod.murc.LongBase / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsBP, GalreVioMod.murc.EspBotPantalla / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsTP, GalreVioMod.murc.EspTopPantalla / FactorDeConversion)
+        familyDoc.FamilyManager.Set(LTot, GalreVioMod.murc.LongMuro / FactorDeConversion)
+        familyDoc.FamilyManager.Set(EsPu, GalreVioMod.murc.EspPunta / FactorDeConversion)
         ' InclPantalla goes through the same millimetre-to-foot division as the lengths, so IncPan
         ' receives its value in feet.
-        familyDoc.FamilyManager.Set(IncPan, Convert.ToDouble(GalreVioMod.murc.InclPantalla / FactorDeConversion))
+        familyDoc.FamilyManager.Set(IncPan, GalreVioMod.murc.InclPantalla / FactorDeConversion)
         If GalreVioMod.murc.Tacon Then
-            familyDoc.FamilyManager.Set(AlTa, Convert.ToDouble(GalreVioMod.murc.AltTacon / FactorDeConversion))
-            familyDoc.FamilyManager.Set(EsTa, Convert.ToDouble(GalreVioMod.murc.EspTacon / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PosiTa, Convert.ToDouble(GalreVioMod.murc.PosTacon / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AlTa, GalreVioMod.murc.AltTacon / FactorDeConversion)
+            familyDoc.FamilyManager.Set(EsTa, GalreVioMod.murc.EspTacon / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PosiTa, GalreVioMod.murc.PosTacon / FactorDeConversion)
 
         End If
 
@@ -549,7 +544,7 @@ Public Class RvtCmd_RcDataFromShcCima
 #Region "Vigas de concreto armado con refuerzo rigido - Esbeltas - defo"
 
     ''' <summary>
-    ''' Copies and opens the template, sizes the beam section by SecctionType, reloads the family,
+    ''' Copies and opens the template, sizes the beam section by SectionType, reloads the family,
     ''' then resizes the framing in the active view of the copy to defo.Longitud.
     ''' </summary>
     Public Sub CreateBeamDefoProy(ByVal commandData As Autodesk.Revit.UI.ExternalCommandData, ByVal ModelDocPath As String, ByVal ModelDocName As String, ByVal ModelDocExt As String)
@@ -563,7 +558,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -588,11 +582,11 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Buscar una familia del archivo
         '''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.defo.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -609,9 +603,9 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Configurar los parametros de secciones T o Rectangulares 
         ' '' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        If GalreVioMod.defo.SecctionType = "Sección T" Then
+        If GalreVioMod.defo.SectionType = GalreVioMod.ST Then
 
-            ' Used only when SecctionType is exactly "Sección T". A value matching neither branch
+            ' Used only when SectionType is exactly GalreVioMod.ST. A value matching neither branch
             ' sets no section parameters, but the family is still reloaded and the beam still
             ' resized.
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
@@ -622,13 +616,13 @@ Public Class RvtCmd_RcDataFromShcCima
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
             ' AnchoAla is written to the family's "Ancho Efectivo" parameter.
-            familyDoc.FamilyManager.Set(AnchoTotal, Convert.ToDouble(GalreVioMod.defo.AnchoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.defo.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraAla, Convert.ToDouble(GalreVioMod.defo.PeraltoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.defo.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoTotal, GalreVioMod.defo.AnchoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.defo.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraAla, GalreVioMod.defo.PeraltoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.defo.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
-        ElseIf GalreVioMod.defo.SecctionType = "Sección Rectangular" Then
+        ElseIf GalreVioMod.defo.SectionType = GalreVioMod.SR Then
 
             ' A rectangular section sets only web width and total depth; the flange parameters
             ' keep their template values.
@@ -637,8 +631,8 @@ Public Class RvtCmd_RcDataFromShcCima
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.defo.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.defo.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.defo.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.defo.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
         End If
@@ -675,10 +669,6 @@ Public Class RvtCmd_RcDataFromShcCima
 
                 famInstance = TryCast(element, FamilyInstance)
 
-                Dim BIP As BuiltInParameter
-
-                BIP = BuiltInParameter.LINE_LENGTH
-
                 ' This assumes every framing instance in the view is placed by a curve. Assigning
                 ' LocationCurve.Curve changes the model, so it needs the open transaction below.
                 Dim LoCu As LocationCurve = famInstance.Location
@@ -686,8 +676,8 @@ Public Class RvtCmd_RcDataFromShcCima
                 ' at half of Longitud converted to feet. For Longitud 6000 mm the ends are at
                 ' -9.8425 and +9.8425 ft, giving a 19.685 ft beam. Every framing instance in the
                 ' view gets this same line.
-                Dim secPC As XYZ = New XYZ(-1 * GalreVioMod.defo.Longitud / 2 / FactorDeConversion, 0, 0)
-                Dim primePC As XYZ = New XYZ(1 * GalreVioMod.defo.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim secPC As XYZ = New XYZ(-GalreVioMod.defo.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim primePC As XYZ = New XYZ(GalreVioMod.defo.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
                 ' Each beam gets its own transaction. Beams already committed keep their new
@@ -729,7 +719,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -754,11 +743,11 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Buscar una familia del archivo
         '''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.Flex.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -775,7 +764,7 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Configurar los parametros de secciones T o Rectangulares 
         ' '' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        If GalreVioMod.Flex.SecctionType = "Sección T" Then
+        If GalreVioMod.Flex.SectionType = GalreVioMod.ST Then
 
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
             Dim AnchoTotal As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho Efectivo")
@@ -784,13 +773,13 @@ Public Class RvtCmd_RcDataFromShcCima
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoTotal, Convert.ToDouble(GalreVioMod.Flex.AnchoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.Flex.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraAla, Convert.ToDouble(GalreVioMod.Flex.PeraltoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.Flex.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoTotal, GalreVioMod.Flex.AnchoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.Flex.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraAla, GalreVioMod.Flex.PeraltoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.Flex.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
-        ElseIf GalreVioMod.Flex.SecctionType = "Sección Rectangular" Then
+        ElseIf GalreVioMod.Flex.SectionType = GalreVioMod.SR Then
 
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
             Dim PeraTotal As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto Total")
@@ -798,8 +787,8 @@ Public Class RvtCmd_RcDataFromShcCima
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.Flex.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.Flex.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.Flex.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.Flex.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
         End If
@@ -831,13 +820,9 @@ Public Class RvtCmd_RcDataFromShcCima
 
                 famInstance = TryCast(element, FamilyInstance)
 
-                Dim BIP As BuiltInParameter
-
-                BIP = BuiltInParameter.LINE_LENGTH
-
                 Dim LoCu As LocationCurve = famInstance.Location
-                Dim secPC As XYZ = New XYZ(-1 * GalreVioMod.Flex.Longitud / 2 / FactorDeConversion, 0, 0)
-                Dim primePC As XYZ = New XYZ(1 * GalreVioMod.Flex.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim secPC As XYZ = New XYZ(-GalreVioMod.Flex.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim primePC As XYZ = New XYZ(GalreVioMod.Flex.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
                 t = New Transaction(doc, "Modify Beam Length")
@@ -875,7 +860,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -900,11 +884,11 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Buscar una familia del archivo
         '''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.Cort.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -921,7 +905,7 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Configurar los parametros de secciones T o Rectangulares 
         ' '' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        If GalreVioMod.Cort.SecctionType = "Sección T" Then
+        If GalreVioMod.Cort.SectionType = GalreVioMod.ST Then
 
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
             Dim AnchoTotal As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho Efectivo")
@@ -930,21 +914,21 @@ Public Class RvtCmd_RcDataFromShcCima
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoTotal, Convert.ToDouble(GalreVioMod.Cort.AnchoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.Cort.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraAla, Convert.ToDouble(GalreVioMod.Cort.PeraltoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.Cort.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoTotal, GalreVioMod.Cort.AnchoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.Cort.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraAla, GalreVioMod.Cort.PeraltoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.Cort.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
-        ElseIf GalreVioMod.Cort.SecctionType = "Sección Rectangular" Then
+        ElseIf GalreVioMod.Cort.SectionType = GalreVioMod.SR Then
 
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
             Dim PeraTotal As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto Total")
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.Cort.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.Cort.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.Cort.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.Cort.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
         End If
@@ -976,13 +960,9 @@ Public Class RvtCmd_RcDataFromShcCima
 
                 famInstance = TryCast(element, FamilyInstance)
 
-                Dim BIP As BuiltInParameter
-
-                BIP = BuiltInParameter.LINE_LENGTH
-
                 Dim LoCu As LocationCurve = famInstance.Location
-                Dim secPC As XYZ = New XYZ(-1 * GalreVioMod.Cort.Longitud / 2 / FactorDeConversion, 0, 0)
-                Dim primePC As XYZ = New XYZ(1 * GalreVioMod.Cort.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim secPC As XYZ = New XYZ(-GalreVioMod.Cort.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim primePC As XYZ = New XYZ(GalreVioMod.Cort.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
                 t = New Transaction(doc, "Modify Beam Length")
@@ -1020,7 +1000,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -1045,11 +1024,11 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Buscar una familia del archivo
         '''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        Dim collector2 As New FilteredElementCollector(doc_cp)
-        collector2.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.Fisu.FamilyName
         Dim familyDoc As Document = Nothing
-        For Each element As Element In collector2
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -1066,7 +1045,7 @@ Public Class RvtCmd_RcDataFromShcCima
         '' Configurar los parametros de secciones T o Rectangulares 
         ' '' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        If GalreVioMod.Fisu.SecctionType = "Sección T" Then
+        If GalreVioMod.Fisu.SectionType = GalreVioMod.ST Then
 
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
             Dim AnchoTotal As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho Efectivo")
@@ -1075,21 +1054,21 @@ Public Class RvtCmd_RcDataFromShcCima
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoTotal, Convert.ToDouble(GalreVioMod.Fisu.AnchoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.Fisu.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraAla, Convert.ToDouble(GalreVioMod.Fisu.PeraltoAla / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.Fisu.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoTotal, GalreVioMod.Fisu.AnchoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.Fisu.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraAla, GalreVioMod.Fisu.PeraltoAla / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.Fisu.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
-        ElseIf GalreVioMod.Fisu.SecctionType = "Sección Rectangular" Then
+        ElseIf GalreVioMod.Fisu.SectionType = GalreVioMod.SR Then
 
             Dim AnchoAlma As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Ancho del Alma")
             Dim PeraTotal As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("Peralto Total")
 
             Dim tx As New Transaction(familyDoc, "ChangeParameters")
             tx.Start()
-            familyDoc.FamilyManager.Set(AnchoAlma, Convert.ToDouble(GalreVioMod.Fisu.AnchoAlma / FactorDeConversion))
-            familyDoc.FamilyManager.Set(PeraTotal, Convert.ToDouble(GalreVioMod.Fisu.PeraltoTotal / FactorDeConversion))
+            familyDoc.FamilyManager.Set(AnchoAlma, GalreVioMod.Fisu.AnchoAlma / FactorDeConversion)
+            familyDoc.FamilyManager.Set(PeraTotal, GalreVioMod.Fisu.PeraltoTotal / FactorDeConversion)
             tx.Commit()
 
         End If
@@ -1122,13 +1101,9 @@ Public Class RvtCmd_RcDataFromShcCima
 
                 famInstance = TryCast(element, FamilyInstance)
 
-                Dim BIP As BuiltInParameter
-
-                BIP = BuiltInParameter.LINE_LENGTH
-
                 Dim LoCu As LocationCurve = famInstance.Location
-                Dim secPC As XYZ = New XYZ(-1 * GalreVioMod.Fisu.Longitud / 2 / FactorDeConversion, 0, 0)
-                Dim primePC As XYZ = New XYZ(1 * GalreVioMod.Fisu.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim secPC As XYZ = New XYZ(-GalreVioMod.Fisu.Longitud / 2 / FactorDeConversion, 0, 0)
+                Dim primePC As XYZ = New XYZ(GalreVioMod.Fisu.Longitud / 2 / FactorDeConversion, 0, 0)
                 Dim newLine As Line = Line.CreateBound(secPC, primePC)
 
                 t = New Transaction(doc, "Modify Beam Length")
@@ -1166,7 +1141,6 @@ Public Class RvtCmd_RcDataFromShcCima
         End If
 
         ''Crear folder temporal
-        Dim BackupFolder As Boolean = False
         Dim PathBackupFolder As String = System.IO.Path.GetTempPath + "Rvt_Galrevio_ModelProj_" + Date.Now.Ticks.ToString + "\"
 
         ''Hacer copia del archivo
@@ -1187,13 +1161,13 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim doc_cp As Autodesk.Revit.DB.Document = commandData.Application.OpenAndActivateDocument(ModelCopyDocPath).Document
 
         '' Buscar una familia del archivo
-        Dim collector4 As New FilteredElementCollector(doc_cp)
-        collector4.OfClass(GetType(Family))
+        Dim familyCollector As New FilteredElementCollector(doc_cp)
+        familyCollector.OfClass(GetType(Family))
         Dim searchFamily As String = GalreVioMod.fcom.FamilyName
 
         Dim familyDoc As Document = Nothing
 
-        For Each element As Element In collector4
+        For Each element As Element In familyCollector
             If DirectCast(element, Family).Name = searchFamily Then
                 familyDoc = doc_cp.EditFamily(DirectCast(element, Family))
                 Exit For
@@ -1209,8 +1183,8 @@ Public Class RvtCmd_RcDataFromShcCima
         Dim h As Autodesk.Revit.DB.FamilyParameter = familyDoc.FamilyManager.Parameter("h")
         Dim tx As New Transaction(familyDoc, "ChangeParameters")
         tx.Start()
-        familyDoc.FamilyManager.Set(Bw, Convert.ToDouble(GalreVioMod.fcom.Ancho / FactorDeConversion))
-        familyDoc.FamilyManager.Set(h, Convert.ToDouble(GalreVioMod.fcom.Peralto / FactorDeConversion))
+        familyDoc.FamilyManager.Set(Bw, GalreVioMod.fcom.Ancho / FactorDeConversion)
+        familyDoc.FamilyManager.Set(h, GalreVioMod.fcom.Peralto / FactorDeConversion)
         tx.Commit()
 
 

@@ -2,7 +2,7 @@ Public Class frmInfo
 
     Private mPos As Point
     Private dPos As Point
-    Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbBG.MouseDown
+    Private Sub pbBG_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbBG.MouseDown
         mPos = MousePosition
     End Sub
 
@@ -11,7 +11,7 @@ Public Class frmInfo
     ''' pointer's step: going from (100,50) to (110,55) shifts it by (10,5). mPos updates on every
     ''' move, so re-entering the strip causes no jump.
     ''' </summary>
-    Private Sub PictureBox1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbBG.MouseMove
+    Private Sub pbBG_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbBG.MouseMove
         If e.Y < 64 Then
             If MouseButtons = MouseButtons.Left Then
                 dPos = MousePosition - mPos

@@ -43,7 +43,6 @@ Public Class frmRcvdData
 
     Private Sub pbBackGround_MouseDown(sender As Object, e As MouseEventArgs) Handles pbBackGround.MouseDown
         mPos = MousePosition
-        mPos = MousePosition
     End Sub
 
     ''' <summary>
@@ -449,13 +448,13 @@ Public Class frmRcvdData
                         GalreVioMod.WorkMod.ModelName = "vigast"
 
                         GalreVioMod.defo.FamilyName = "Viga sección T"
-                        GalreVioMod.defo.SecctionType = "Sección T"
+                        GalreVioMod.defo.SectionType = GalreVioMod.ST
 
                     Else
                         GalreVioMod.WorkMod.ModelName = "vigasr"
 
                         GalreVioMod.defo.FamilyName = "Viga sección rectangular"
-                        GalreVioMod.defo.SecctionType = "Sección Rectangular"
+                        GalreVioMod.defo.SectionType = GalreVioMod.SR
 
                     End If
 
@@ -463,7 +462,7 @@ Public Class frmRcvdData
                     GalreVioMod.defo.PeraltoTotal = Registry.GetValue(regKey, "PeraltoTotal", Nothing)
                     GalreVioMod.defo.AnchoAlma = Registry.GetValue(regKey, "AnchoAlma", Nothing)
 
-                    If GalreVioMod.defo.SecctionType = "Sección T" Then
+                    If GalreVioMod.defo.SectionType = GalreVioMod.ST Then
                         GalreVioMod.defo.AnchoAla = Registry.GetValue(regKey, "AnchoAla", Nothing)
                         GalreVioMod.defo.PeraltoAla = Registry.GetValue(regKey, "PeraltoAla", Nothing)
                     End If
@@ -474,14 +473,14 @@ Public Class frmRcvdData
                         GalreVioMod.WorkMod.ModelName = "vigast"
 
                         GalreVioMod.Flex.FamilyName = "Viga sección T"
-                        GalreVioMod.Flex.SecctionType = "Sección T"
+                        GalreVioMod.Flex.SectionType = GalreVioMod.ST
 
                     Else
 
                         GalreVioMod.WorkMod.ModelName = "vigasr"
 
                         GalreVioMod.Flex.FamilyName = "Viga sección rectangular"
-                        GalreVioMod.Flex.SecctionType = "Sección Rectangular"
+                        GalreVioMod.Flex.SectionType = GalreVioMod.SR
 
                     End If
 
@@ -489,7 +488,7 @@ Public Class frmRcvdData
                     GalreVioMod.Flex.PeraltoTotal = Registry.GetValue(regKey, "PeraltoTotal", Nothing)
                     GalreVioMod.Flex.AnchoAlma = Registry.GetValue(regKey, "AnchoAlma", Nothing)
 
-                    If GalreVioMod.Flex.SecctionType = "Sección T" Then
+                    If GalreVioMod.Flex.SectionType = GalreVioMod.ST Then
                         GalreVioMod.Flex.AnchoAla = Registry.GetValue(regKey, "AnchoAla", Nothing)
                         GalreVioMod.Flex.PeraltoAla = Registry.GetValue(regKey, "PeraltoAla", Nothing)
                     End If
@@ -499,14 +498,14 @@ Public Class frmRcvdData
                         GalreVioMod.WorkMod.ModelName = "vigast"
 
                         GalreVioMod.Cort.FamilyName = "Viga sección T"
-                        GalreVioMod.Cort.SecctionType = "Sección T"
+                        GalreVioMod.Cort.SectionType = GalreVioMod.ST
 
                     Else
 
                         GalreVioMod.WorkMod.ModelName = "vigasr"
 
                         GalreVioMod.Cort.FamilyName = "Viga sección rectangular"
-                        GalreVioMod.Cort.SecctionType = "Sección Rectangular"
+                        GalreVioMod.Cort.SectionType = GalreVioMod.SR
 
                     End If
 
@@ -514,7 +513,7 @@ Public Class frmRcvdData
                     GalreVioMod.Cort.PeraltoTotal = Registry.GetValue(regKey, "PeraltoTotal", Nothing)
                     GalreVioMod.Cort.AnchoAlma = Registry.GetValue(regKey, "AnchoAlma", Nothing)
 
-                    If GalreVioMod.Cort.SecctionType = "Sección T" Then
+                    If GalreVioMod.Cort.SectionType = GalreVioMod.ST Then
                         GalreVioMod.Cort.AnchoAla = Registry.GetValue(regKey, "AnchoAla", Nothing)
                         GalreVioMod.Cort.PeraltoAla = Registry.GetValue(regKey, "PeraltoAla", Nothing)
                     End If
@@ -524,14 +523,14 @@ Public Class frmRcvdData
                         GalreVioMod.WorkMod.ModelName = "vigast"
 
                         GalreVioMod.Fisu.FamilyName = "Viga sección T"
-                        GalreVioMod.Fisu.SecctionType = "Sección T"
+                        GalreVioMod.Fisu.SectionType = GalreVioMod.ST
 
                     Else
 
                         GalreVioMod.WorkMod.ModelName = "vigasr"
 
                         GalreVioMod.Fisu.FamilyName = "Viga sección rectangular"
-                        GalreVioMod.Fisu.SecctionType = "Sección Rectangular"
+                        GalreVioMod.Fisu.SectionType = GalreVioMod.SR
 
                     End If
 
@@ -539,7 +538,7 @@ Public Class frmRcvdData
                     GalreVioMod.Fisu.PeraltoTotal = Registry.GetValue(regKey, "PeraltoTotal", Nothing)
                     GalreVioMod.Fisu.AnchoAlma = Registry.GetValue(regKey, "AnchoAlma", Nothing)
 
-                    If GalreVioMod.Fisu.SecctionType = "Sección T" Then
+                    If GalreVioMod.Fisu.SectionType = GalreVioMod.ST Then
                         GalreVioMod.Fisu.AnchoAla = Registry.GetValue(regKey, "AnchoAla", Nothing)
                         GalreVioMod.Fisu.PeraltoAla = Registry.GetValue(regKey, "PeraltoAla", Nothing)
                     End If
@@ -781,7 +780,6 @@ Public Class frmRcvdData
 
     Private Sub edIntLongitud_KeyPress(sender As Object, e As KeyPressEventArgs) Handles edIntLongitud.KeyPress
         e.Handled = True
-        Dim value As String = sender.text
 
         ' Backspace is let through so the user can still delete. Every other non-digit, including
         ' '.', ',' and '-', is discarded.

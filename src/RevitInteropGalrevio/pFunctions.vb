@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.IO.MemoryStream
 Imports Microsoft.VisualBasic.FileIO
-Imports Microsoft.VisualBasic.FileIO.FileSystemOption
 Imports Microsoft.VisualBasic.FileIO.FileSystem
 
 Public Class pFunctions
