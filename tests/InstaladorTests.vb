@@ -29,7 +29,7 @@ Public Class InstaladorTests
     Private Function Cargar() As String
         Using f As New Instalar_Revit_Interop_Galrevio.MainForm
             f.Show()
-            Return f.TextBox1.Text
+            Return f.edInfo.Text
         End Using
     End Function
 
@@ -61,7 +61,7 @@ Public Class InstaladorTests
         Using f As New Instalar_Revit_Interop_Galrevio.MainForm
             f.Show()
             Assert.True(f.IsDisposed OrElse Not f.Visible)
-            Assert.Equal("", f.TextBox1.Text)
+            Assert.Equal("", f.edInfo.Text)
         End Using
         Assert.True(File.Exists(Path.Combine(Addins, "2016", "Galrevio.addin")))
     End Sub

@@ -24,7 +24,7 @@ Partial Class MainForm
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm))
         Me.btOK = New System.Windows.Forms.Button()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.edInfo = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         '
         'btOK
@@ -37,25 +37,25 @@ Partial Class MainForm
         Me.btOK.Text = "OK"
         Me.btOK.UseVisualStyleBackColor = True
         '
-        'TextBox1
+        'edInfo
         '
-        Me.TextBox1.BackColor = System.Drawing.SystemColors.Control
-        Me.TextBox1.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.TextBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.TextBox1.Location = New System.Drawing.Point(12, 20)
-        Me.TextBox1.Multiline = True
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(372, 47)
-        Me.TextBox1.TabIndex = 2
-        Me.TextBox1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.edInfo.BackColor = System.Drawing.SystemColors.Control
+        Me.edInfo.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.edInfo.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.edInfo.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.edInfo.Location = New System.Drawing.Point(12, 20)
+        Me.edInfo.Multiline = True
+        Me.edInfo.Name = "edInfo"
+        Me.edInfo.Size = New System.Drawing.Size(372, 47)
+        Me.edInfo.TabIndex = 2
+        Me.edInfo.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'MainForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(396, 106)
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.edInfo)
         Me.Controls.Add(Me.btOK)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -68,6 +68,6 @@ Partial Class MainForm
     End Sub
 
     Friend WithEvents btOK As System.Windows.Forms.Button
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents edInfo As System.Windows.Forms.TextBox
 
 End Class

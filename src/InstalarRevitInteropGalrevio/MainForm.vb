@@ -10,22 +10,22 @@ Public Class MainForm
     ''' second. Returns "" when neither key holds a non-empty value.
     ''' </summary>
     Function GetGalrevioPath() As String
-        Dim subKey_x64 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\WOW6432Node\GalreVio\InstalledVersions"
-        Dim subKey_x86 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\GalreVio\InstalledVersions"
+        Dim subKey_x86 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\WOW6432Node\GalreVio\InstalledVersions"
+        Dim subKey_x64 As String = "HKEY_LOCAL_MACHINE\SOFTWARE\GalreVio\InstalledVersions"
 
         Dim path As String = ""
 
-        If My.Computer.Registry.GetValue(subKey_x64, GalrevioVersion, Nothing) IsNot Nothing Then
-            If My.Computer.Registry.GetValue(subKey_x64, GalrevioVersion, Nothing) <> "" Then
-                path = CStr(My.Computer.Registry.GetValue(subKey_x64, GalrevioVersion, Nothing))
+        If My.Computer.Registry.GetValue(subKey_x86, GalrevioVersion, Nothing) IsNot Nothing Then
+            If My.Computer.Registry.GetValue(subKey_x86, GalrevioVersion, Nothing) <> "" Then
+                path = My.Computer.Registry.GetValue(subKey_x86, GalrevioVersion, Nothing)
             End If
         End If
 
         ' The second key is read only when the first gave nothing.
         If path = "" Then
-            If My.Computer.Registry.GetValue(subKey_x86, GalrevioVersion, Nothing) IsNot Nothing Then
-                If My.Computer.Registry.GetValue(subKey_x86, GalrevioVersion, Nothing) <> "" Then
-                    path = CStr(My.Computer.Registry.GetValue(subKey_x86, GalrevioVersion, Nothing))
+            If My.Computer.Registry.GetValue(subKey_x64, GalrevioVersion, Nothing) IsNot Nothing Then
+                If My.Computer.Registry.GetValue(subKey_x64, GalrevioVersion, Nothing) <> "" Then
+                    path = My.Computer.Registry.GetValue(subKey_x64, GalrevioVersion, Nothing)
                 End If
             End If
         End If
@@ -33,13 +33,12 @@ Public Class MainForm
         Return path
     End Function
 
-    Dim plgPath1 As String = ""
-    Dim plgPath2 As String = "\Galrevio.plg\ADSK\Revit_Interop_Galrevio.dll"
+    Dim galrevioFolder As String = ""
+    Dim plgRelativePath As String = "\Galrevio.plg\ADSK\Revit_Interop_Galrevio.dll"
     Function CreateAddIns(ByVal plgPath As String) As Boolean
         Dim addInFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Autodesk\Revit\Addins\"
-        Dim notError As Boolean = False
+        Dim hasError As Boolean = False
 
-        Dim PLGPATH_VALUE As String = plgPath
         Dim CLIENTID_VALUE As String = "5A0846D9-CBB3-4674-9ED9-894EEA0DFC72"
         Dim FULLCLASSNAME_VALUE As String = "Revit.Interop.Galrevio.RvtCmd_RcDataFromShcCima"
         Dim TEXT_VALUE As String = "Galrevio"
@@ -63,7 +62,7 @@ Public Class MainForm
                 AddInStreamWriter.WriteLine("<RevitAddIns> ")
                 AddInStreamWriter.WriteLine("  <AddIn Type=""Command"">")
                 ' The values go into the XML unescaped, so none may contain < or &.
-                AddInStreamWriter.WriteLine("    <Assembly>" & PLGPATH_VALUE & "</Assembly>")
+                AddInStreamWriter.WriteLine("    <Assembly>" & plgPath & "</Assembly>")
                 AddInStreamWriter.WriteLine("    <ClientId>" & CLIENTID_VALUE & "</ClientId>")
                 AddInStreamWriter.WriteLine("    <FullClassName>" & FULLCLASSNAME_VALUE & "</FullClassName>")
                 AddInStreamWriter.WriteLine("    <Text>" & TEXT_VALUE & "</Text>")
@@ -75,54 +74,53 @@ Public Class MainForm
                 AddInStreamWriter.WriteLine("</RevitAddIns>")
                 AddInStreamWriter.Close()
             Catch ex As Exception
-                notError = True
+                hasError = True
             End Try
         Next
 
-        Return Not notError
+        Return Not hasError
     End Function
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim ComadLineArg As String = ""
-        Dim galrevioPath As String = ""
-        Dim notError As Boolean = False
+        Dim CommandLineArg As String = ""
+        Dim plgPath As String = ""
 
         Try
             ' Item(0) throws when there are no arguments, which means interactive mode. Any
             ' non-empty argument means silent mode.
-            ComadLineArg = My.Application.CommandLineArgs.Item(0)
+            CommandLineArg = My.Application.CommandLineArgs.Item(0)
         Catch ex As Exception
-            ComadLineArg = ""
+            CommandLineArg = ""
         End Try
 
         ' The registry value must name an existing file, because its folder, not the value itself,
-        ' is the base of the plug-in path. If the file is absent, plgPath1 keeps its previous
+        ' is the base of the plug-in path. If the file is absent, galrevioFolder keeps its previous
         ' value.
         If System.IO.File.Exists(GetGalrevioPath()) Then
-            plgPath1 = System.IO.Path.GetDirectoryName(GetGalrevioPath())
+            galrevioFolder = System.IO.Path.GetDirectoryName(GetGalrevioPath())
         End If
 
         ' For example, a value of "C:\SC\Galrevio.exe" gives
         ' "C:\SC\Galrevio.plg\ADSK\Revit_Interop_Galrevio.dll".
-        galrevioPath = plgPath1 & plgPath2
+        plgPath = galrevioFolder & plgRelativePath
 
-        If IO.File.Exists(galrevioPath) Then
-            If CreateAddIns(galrevioPath) Then
-                If ComadLineArg = "" Then
-                    TextBox1.Text = "Plugins instalado con exito en el equipo"
+        If IO.File.Exists(plgPath) Then
+            If CreateAddIns(plgPath) Then
+                If CommandLineArg = "" Then
+                    edInfo.Text = "Plugins instalado con exito en el equipo"
                 Else
                     Me.Close()
                 End If
             Else
-                If ComadLineArg = "" Then
-                    TextBox1.Text = "Ocurrió un error al instalar el plugins"
+                If CommandLineArg = "" Then
+                    edInfo.Text = "Ocurrió un error al instalar el plugins"
                 Else
                     Me.Close()
                 End If
             End If
         Else
-            If ComadLineArg = "" Then
-                TextBox1.Text = "La versión " & GalrevioVersion & " de Galrevio no está instalada en el equipo"
+            If CommandLineArg = "" Then
+                edInfo.Text = "La versión " & GalrevioVersion & " de Galrevio no está instalada en el equipo"
             Else
                 Me.Close()
             End If
