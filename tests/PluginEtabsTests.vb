@@ -78,9 +78,9 @@ Public Class PluginEtabsTests
         Assert.Equal(15.0, CDbl(fila("Fz (kN)")), 6)
         Assert.Equal(-67.5, CDbl(fila("Mx (kNm)")), 6)
 
-        Form.btCheclAllCases.PerformClick()
+        Form.btCheckAllCases.PerformClick()
         Assert.Equal(8, Form.Dt.Rows.Count)
-        Form.btUnCheclAllJoints.PerformClick()
+        Form.btUnCheckAllJoints.PerformClick()
         Assert.Equal(0, Form.Dt.Rows.Count)
         Assert.False(Form.btNext.Enabled)
     End Sub
@@ -90,7 +90,7 @@ Public Class PluginEtabsTests
         Arrancar(Modelo(True))
         Form.chAutoUpdate.Checked = False
 
-        Form.btCheclAllCases.PerformClick()
+        Form.btCheckAllCases.PerformClick()
         Assert.Equal(4, Form.Dt.Rows.Count)
         Assert.False(Form.btNext.Enabled)
         Form.btUpdate.PerformClick()
@@ -101,11 +101,11 @@ Public Class PluginEtabsTests
     <Fact>
     Public Sub UnModeloSinResultadosSeAnalizaDesdeElBoton()
         Arrancar(Modelo(False))
-        Assert.True(Form.btRunAnalisys.Visible)
+        Assert.True(Form.btRunAnalysis.Visible)
         Assert.Equal(0, Form.Dt.Rows.Count)
 
-        Form.btRunAnalisys.PerformClick()
-        Assert.False(Form.btRunAnalisys.Visible)
+        Form.btRunAnalysis.PerformClick()
+        Assert.False(Form.btRunAnalysis.Visible)
         Assert.Equal(4, Form.Dt.Rows.Count)
     End Sub
 
@@ -113,9 +113,9 @@ Public Class PluginEtabsTests
     Public Sub UnModeloSinGuardarNoSeAnaliza()
         Arrancar(Modelo(False, False))
 
-        Dim textos = Mensajes(Sub() Form.btRunAnalisys.PerformClick())
+        Dim textos = Mensajes(Sub() Form.btRunAnalysis.PerformClick())
         Assert.StartsWith("Ocurrió un error durante la ejecución del análisis del modelo", Assert.Single(textos))
-        Assert.True(Form.btRunAnalisys.Visible)
+        Assert.True(Form.btRunAnalysis.Visible)
     End Sub
 
     <Fact>

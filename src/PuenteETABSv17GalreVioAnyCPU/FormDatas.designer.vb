@@ -27,17 +27,17 @@ Partial Class FormDatas
         Me.btUpdate = New System.Windows.Forms.Button()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.chlbCases = New System.Windows.Forms.CheckedListBox()
-        Me.btUnCheclAllCases = New System.Windows.Forms.Button()
-        Me.btCheclAllCases = New System.Windows.Forms.Button()
+        Me.btUnCheckAllCases = New System.Windows.Forms.Button()
+        Me.btCheckAllCases = New System.Windows.Forms.Button()
         Me.chlbCombos = New System.Windows.Forms.CheckedListBox()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.btCheclAllCombos = New System.Windows.Forms.Button()
-        Me.btUnCheclAllCombos = New System.Windows.Forms.Button()
+        Me.btCheckAllCombos = New System.Windows.Forms.Button()
+        Me.btUnCheckAllCombos = New System.Windows.Forms.Button()
         Me.chlbJoints = New System.Windows.Forms.CheckedListBox()
-        Me.btRunAnalisys = New System.Windows.Forms.Button()
+        Me.btRunAnalysis = New System.Windows.Forms.Button()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.btCheclAllJoints = New System.Windows.Forms.Button()
-        Me.btUnCheclAllJoints = New System.Windows.Forms.Button()
+        Me.btCheckAllJoints = New System.Windows.Forms.Button()
+        Me.btUnCheckAllJoints = New System.Windows.Forms.Button()
         Me.chAutoUpdate = New System.Windows.Forms.CheckBox()
         Me.cbShcVersions = New System.Windows.Forms.ComboBox()
         Me.btNext = New System.Windows.Forms.Button()
@@ -51,7 +51,7 @@ Partial Class FormDatas
         Me.imagHelp = New System.Windows.Forms.PictureBox()
         Me.PictureBox8 = New System.Windows.Forms.PictureBox()
         Me.PictureBox7 = New System.Windows.Forms.PictureBox()
-        Me.PictureBox6 = New System.Windows.Forms.PictureBox()
+        Me.pbClose = New System.Windows.Forms.PictureBox()
         Me.PictureBox5 = New System.Windows.Forms.PictureBox()
         Me.PictureBox4 = New System.Windows.Forms.PictureBox()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
@@ -65,7 +65,7 @@ Partial Class FormDatas
         CType(Me.imagHelp, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pbClose, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -98,8 +98,8 @@ Partial Class FormDatas
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.chlbCases)
-        Me.GroupBox1.Controls.Add(Me.btUnCheclAllCases)
-        Me.GroupBox1.Controls.Add(Me.btCheclAllCases)
+        Me.GroupBox1.Controls.Add(Me.btUnCheckAllCases)
+        Me.GroupBox1.Controls.Add(Me.btCheckAllCases)
         Me.GroupBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox1.Location = New System.Drawing.Point(13, 108)
         Me.GroupBox1.Name = "GroupBox1"
@@ -122,25 +122,25 @@ Partial Class FormDatas
         Me.chlbCases.TabIndex = 14
         Me.chlbCases.ThreeDCheckBoxes = True
         '
-        'btUnCheclAllCases
+        'btUnCheckAllCases
         '
-        Me.btUnCheclAllCases.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btUnCheclAllCases.Image = My.Resources.Resources.UncheckAll
-        Me.btUnCheclAllCases.Location = New System.Drawing.Point(199, 79)
-        Me.btUnCheclAllCases.Name = "btUnCheclAllCases"
-        Me.btUnCheclAllCases.Size = New System.Drawing.Size(23, 54)
-        Me.btUnCheclAllCases.TabIndex = 15
-        Me.btUnCheclAllCases.UseVisualStyleBackColor = True
+        Me.btUnCheckAllCases.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btUnCheckAllCases.Image = My.Resources.Resources.UncheckAll
+        Me.btUnCheckAllCases.Location = New System.Drawing.Point(199, 79)
+        Me.btUnCheckAllCases.Name = "btUnCheckAllCases"
+        Me.btUnCheckAllCases.Size = New System.Drawing.Size(23, 54)
+        Me.btUnCheckAllCases.TabIndex = 15
+        Me.btUnCheckAllCases.UseVisualStyleBackColor = True
         '
-        'btCheclAllCases
+        'btCheckAllCases
         '
-        Me.btCheclAllCases.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btCheclAllCases.Image = My.Resources.Resources.CheckAll
-        Me.btCheclAllCases.Location = New System.Drawing.Point(199, 19)
-        Me.btCheclAllCases.Name = "btCheclAllCases"
-        Me.btCheclAllCases.Size = New System.Drawing.Size(23, 54)
-        Me.btCheclAllCases.TabIndex = 14
-        Me.btCheclAllCases.UseVisualStyleBackColor = True
+        Me.btCheckAllCases.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btCheckAllCases.Image = My.Resources.Resources.CheckAll
+        Me.btCheckAllCases.Location = New System.Drawing.Point(199, 19)
+        Me.btCheckAllCases.Name = "btCheckAllCases"
+        Me.btCheckAllCases.Size = New System.Drawing.Size(23, 54)
+        Me.btCheckAllCases.TabIndex = 14
+        Me.btCheckAllCases.UseVisualStyleBackColor = True
         '
         'chlbCombos
         '
@@ -158,8 +158,8 @@ Partial Class FormDatas
         'GroupBox2
         '
         Me.GroupBox2.Controls.Add(Me.chlbCombos)
-        Me.GroupBox2.Controls.Add(Me.btCheclAllCombos)
-        Me.GroupBox2.Controls.Add(Me.btUnCheclAllCombos)
+        Me.GroupBox2.Controls.Add(Me.btCheckAllCombos)
+        Me.GroupBox2.Controls.Add(Me.btUnCheckAllCombos)
         Me.GroupBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox2.Location = New System.Drawing.Point(13, 254)
         Me.GroupBox2.Name = "GroupBox2"
@@ -168,25 +168,25 @@ Partial Class FormDatas
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "Combinaciones de carga"
         '
-        'btCheclAllCombos
+        'btCheckAllCombos
         '
-        Me.btCheclAllCombos.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btCheclAllCombos.Image = My.Resources.Resources.CheckAll
-        Me.btCheclAllCombos.Location = New System.Drawing.Point(199, 19)
-        Me.btCheclAllCombos.Name = "btCheclAllCombos"
-        Me.btCheclAllCombos.Size = New System.Drawing.Size(23, 54)
-        Me.btCheclAllCombos.TabIndex = 9
-        Me.btCheclAllCombos.UseVisualStyleBackColor = True
+        Me.btCheckAllCombos.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btCheckAllCombos.Image = My.Resources.Resources.CheckAll
+        Me.btCheckAllCombos.Location = New System.Drawing.Point(199, 19)
+        Me.btCheckAllCombos.Name = "btCheckAllCombos"
+        Me.btCheckAllCombos.Size = New System.Drawing.Size(23, 54)
+        Me.btCheckAllCombos.TabIndex = 9
+        Me.btCheckAllCombos.UseVisualStyleBackColor = True
         '
-        'btUnCheclAllCombos
+        'btUnCheckAllCombos
         '
-        Me.btUnCheclAllCombos.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btUnCheclAllCombos.Image = My.Resources.Resources.UncheckAll
-        Me.btUnCheclAllCombos.Location = New System.Drawing.Point(199, 79)
-        Me.btUnCheclAllCombos.Name = "btUnCheclAllCombos"
-        Me.btUnCheclAllCombos.Size = New System.Drawing.Size(23, 54)
-        Me.btUnCheclAllCombos.TabIndex = 10
-        Me.btUnCheclAllCombos.UseVisualStyleBackColor = True
+        Me.btUnCheckAllCombos.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btUnCheckAllCombos.Image = My.Resources.Resources.UncheckAll
+        Me.btUnCheckAllCombos.Location = New System.Drawing.Point(199, 79)
+        Me.btUnCheckAllCombos.Name = "btUnCheckAllCombos"
+        Me.btUnCheckAllCombos.Size = New System.Drawing.Size(23, 54)
+        Me.btUnCheckAllCombos.TabIndex = 10
+        Me.btUnCheckAllCombos.UseVisualStyleBackColor = True
         '
         'chlbJoints
         '
@@ -201,27 +201,27 @@ Partial Class FormDatas
         Me.chlbJoints.TabIndex = 7
         Me.chlbJoints.ThreeDCheckBoxes = True
         '
-        'btRunAnalisys
+        'btRunAnalysis
         '
-        Me.btRunAnalisys.BackColor = System.Drawing.SystemColors.ActiveCaption
-        Me.btRunAnalisys.Cursor = System.Windows.Forms.Cursors.Default
-        Me.btRunAnalisys.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.btRunAnalisys.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btRunAnalisys.Font = New System.Drawing.Font("Arial", 21.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btRunAnalisys.ForeColor = System.Drawing.Color.Maroon
-        Me.btRunAnalisys.Location = New System.Drawing.Point(258, 241)
-        Me.btRunAnalisys.Name = "btRunAnalisys"
-        Me.btRunAnalisys.Size = New System.Drawing.Size(660, 52)
-        Me.btRunAnalisys.TabIndex = 69
-        Me.btRunAnalisys.Text = "RUN ANALISYS"
-        Me.btRunAnalisys.UseVisualStyleBackColor = False
-        Me.btRunAnalisys.Visible = False
+        Me.btRunAnalysis.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.btRunAnalysis.Cursor = System.Windows.Forms.Cursors.Default
+        Me.btRunAnalysis.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.btRunAnalysis.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btRunAnalysis.Font = New System.Drawing.Font("Arial", 21.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btRunAnalysis.ForeColor = System.Drawing.Color.Maroon
+        Me.btRunAnalysis.Location = New System.Drawing.Point(258, 241)
+        Me.btRunAnalysis.Name = "btRunAnalysis"
+        Me.btRunAnalysis.Size = New System.Drawing.Size(660, 52)
+        Me.btRunAnalysis.TabIndex = 69
+        Me.btRunAnalysis.Text = "RUN ANALISYS"
+        Me.btRunAnalysis.UseVisualStyleBackColor = False
+        Me.btRunAnalysis.Visible = False
         '
         'GroupBox3
         '
         Me.GroupBox3.Controls.Add(Me.chlbJoints)
-        Me.GroupBox3.Controls.Add(Me.btCheclAllJoints)
-        Me.GroupBox3.Controls.Add(Me.btUnCheclAllJoints)
+        Me.GroupBox3.Controls.Add(Me.btCheckAllJoints)
+        Me.GroupBox3.Controls.Add(Me.btUnCheckAllJoints)
         Me.GroupBox3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox3.Location = New System.Drawing.Point(13, 404)
         Me.GroupBox3.Name = "GroupBox3"
@@ -230,25 +230,25 @@ Partial Class FormDatas
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "Apoyos"
         '
-        'btCheclAllJoints
+        'btCheckAllJoints
         '
-        Me.btCheclAllJoints.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btCheclAllJoints.Image = My.Resources.Resources.CheckAll
-        Me.btCheclAllJoints.Location = New System.Drawing.Point(199, 19)
-        Me.btCheclAllJoints.Name = "btCheclAllJoints"
-        Me.btCheclAllJoints.Size = New System.Drawing.Size(23, 54)
-        Me.btCheclAllJoints.TabIndex = 11
-        Me.btCheclAllJoints.UseVisualStyleBackColor = True
+        Me.btCheckAllJoints.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btCheckAllJoints.Image = My.Resources.Resources.CheckAll
+        Me.btCheckAllJoints.Location = New System.Drawing.Point(199, 19)
+        Me.btCheckAllJoints.Name = "btCheckAllJoints"
+        Me.btCheckAllJoints.Size = New System.Drawing.Size(23, 54)
+        Me.btCheckAllJoints.TabIndex = 11
+        Me.btCheckAllJoints.UseVisualStyleBackColor = True
         '
-        'btUnCheclAllJoints
+        'btUnCheckAllJoints
         '
-        Me.btUnCheclAllJoints.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.btUnCheclAllJoints.Image = My.Resources.Resources.UncheckAll
-        Me.btUnCheclAllJoints.Location = New System.Drawing.Point(199, 79)
-        Me.btUnCheclAllJoints.Name = "btUnCheclAllJoints"
-        Me.btUnCheclAllJoints.Size = New System.Drawing.Size(23, 54)
-        Me.btUnCheclAllJoints.TabIndex = 12
-        Me.btUnCheclAllJoints.UseVisualStyleBackColor = True
+        Me.btUnCheckAllJoints.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.btUnCheckAllJoints.Image = My.Resources.Resources.UncheckAll
+        Me.btUnCheckAllJoints.Location = New System.Drawing.Point(199, 79)
+        Me.btUnCheckAllJoints.Name = "btUnCheckAllJoints"
+        Me.btUnCheckAllJoints.Size = New System.Drawing.Size(23, 54)
+        Me.btUnCheckAllJoints.TabIndex = 12
+        Me.btUnCheckAllJoints.UseVisualStyleBackColor = True
         '
         'chAutoUpdate
         '
@@ -402,15 +402,15 @@ Partial Class FormDatas
         Me.PictureBox7.TabIndex = 62
         Me.PictureBox7.TabStop = False
         '
-        'PictureBox6
+        'pbClose
         '
-        Me.PictureBox6.Image = My.Resources.Resources.close_normal
-        Me.PictureBox6.Location = New System.Drawing.Point(887, 1)
-        Me.PictureBox6.Name = "PictureBox6"
-        Me.PictureBox6.Size = New System.Drawing.Size(41, 30)
-        Me.PictureBox6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.PictureBox6.TabIndex = 61
-        Me.PictureBox6.TabStop = False
+        Me.pbClose.Image = My.Resources.Resources.close_normal
+        Me.pbClose.Location = New System.Drawing.Point(887, 1)
+        Me.pbClose.Name = "pbClose"
+        Me.pbClose.Size = New System.Drawing.Size(41, 30)
+        Me.pbClose.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.pbClose.TabIndex = 61
+        Me.pbClose.TabStop = False
         '
         'PictureBox5
         '
@@ -480,7 +480,7 @@ Partial Class FormDatas
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.btRunAnalisys)
+        Me.Controls.Add(Me.btRunAnalysis)
         Me.Controls.Add(Me.lbInfo)
         Me.Controls.Add(Me.ImagLoading)
         Me.Controls.Add(Me.btUpdate)
@@ -488,7 +488,7 @@ Partial Class FormDatas
         Me.Controls.Add(Me.imagHelp)
         Me.Controls.Add(Me.PictureBox8)
         Me.Controls.Add(Me.PictureBox7)
-        Me.Controls.Add(Me.PictureBox6)
+        Me.Controls.Add(Me.pbClose)
         Me.Controls.Add(Me.PictureBox5)
         Me.Controls.Add(Me.PictureBox4)
         Me.Controls.Add(Me.PictureBox2)
@@ -519,7 +519,7 @@ Partial Class FormDatas
         CType(Me.imagHelp, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pbClose, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
@@ -534,25 +534,25 @@ Partial Class FormDatas
     Friend WithEvents btUpdate As System.Windows.Forms.Button
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents chlbCases As System.Windows.Forms.CheckedListBox
-    Friend WithEvents btUnCheclAllCases As System.Windows.Forms.Button
-    Friend WithEvents btCheclAllCases As System.Windows.Forms.Button
+    Friend WithEvents btUnCheckAllCases As System.Windows.Forms.Button
+    Friend WithEvents btCheckAllCases As System.Windows.Forms.Button
     Friend WithEvents imagHelp As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
-    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents pbClose As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
-    Friend WithEvents btCheclAllCombos As System.Windows.Forms.Button
+    Friend WithEvents btCheckAllCombos As System.Windows.Forms.Button
     Friend WithEvents chlbCombos As System.Windows.Forms.CheckedListBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents btUnCheclAllCombos As System.Windows.Forms.Button
+    Friend WithEvents btUnCheckAllCombos As System.Windows.Forms.Button
     Friend WithEvents chlbJoints As System.Windows.Forms.CheckedListBox
-    Friend WithEvents btCheclAllJoints As System.Windows.Forms.Button
-    Friend WithEvents btUnCheclAllJoints As System.Windows.Forms.Button
-    Friend WithEvents btRunAnalisys As System.Windows.Forms.Button
+    Friend WithEvents btCheckAllJoints As System.Windows.Forms.Button
+    Friend WithEvents btUnCheckAllJoints As System.Windows.Forms.Button
+    Friend WithEvents btRunAnalysis As System.Windows.Forms.Button
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents chAutoUpdate As System.Windows.Forms.CheckBox
     Friend WithEvents cbShcVersions As System.Windows.Forms.ComboBox

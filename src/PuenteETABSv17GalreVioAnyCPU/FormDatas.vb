@@ -25,7 +25,7 @@ Public Class FormDatas
     Public DtM2 As New DataColumn("My (kNm)", GetType(Double))
     Public DtM3 As New DataColumn("Mz (kNm)", GetType(Double))
 
-    Private PresenttUnits As eUnits
+    Private PresentUnits As eUnits
 
     Private AppVersion As String = "1.3.0"
     Private AppCopyRight As String = "CopyRight © 2015 - 2019. Todos los derechos reservados."
@@ -48,8 +48,8 @@ Public Class FormDatas
         ISapPlugin = inISapPlugin
     End Sub
 
-    Private Sub FramesFromTextForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        SapModel.SetPresentUnits(PresenttUnits)
+    Private Sub FormDatas_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        SapModel.SetPresentUnits(PresentUnits)
         ' Hands control back to ETABS. Each way of closing the form goes through this handler.
         ISapPlugin.Finish(0)
     End Sub
@@ -202,7 +202,6 @@ Public Class FormDatas
         Dim ListaCasos() As String = Nothing
         Dim ListaCarga() As String = Nothing
         Dim coma() As String = Nothing
-        Dim count As Integer = 0
         Dim nombres() As String = Nothing
         Dim listaTipos() As Double = Nothing
         Dim Fx() As Double = Nothing
@@ -310,9 +309,9 @@ Public Class FormDatas
     Public Function CheckCases() As Boolean
         Dim CaseName(0) As String
         Dim number As Integer
-        Dim caseStatus1(0) As Integer
+        Dim caseStatus(0) As Integer
 
-        SapModel.Analyze.GetCaseStatus(number, CaseName, caseStatus1)
+        SapModel.Analyze.GetCaseStatus(number, CaseName, caseStatus)
         If number = 0 Then
             Return False
         Else
@@ -392,7 +391,7 @@ Public Class FormDatas
         cbShcVersions.SelectedIndex = ShcVersionToOpenIndex
 
         'Conectando con ETABS
-        PresenttUnits = SapModel.GetPresentUnits()
+        PresentUnits = SapModel.GetPresentUnits()
         ' Results are read in kN and m so that they match the column headers. The user's units are
         ' saved first and restored on Closing.
         SapModel.SetPresentUnits(eUnits.kN_m_C)
@@ -405,9 +404,9 @@ Public Class FormDatas
         ' An unlocked model is treated as having no results. The button fills the form and covers
         ' the lists until the analysis runs.
         If Not SapModel.GetModelIsLocked() Then
-            btRunAnalisys.Text = "EL MODELO ACTUAL NO CONTIENE RESULTADOS" + vbCr + vbCr + "HAGA CLICK AQUÍ  PARA EJECUTAR EL ANÁLISIS DEL MODELO"
-            btRunAnalisys.Dock = DockStyle.Fill
-            btRunAnalisys.Visible = True
+            btRunAnalysis.Text = "EL MODELO ACTUAL NO CONTIENE RESULTADOS" + vbCr + vbCr + "HAGA CLICK AQUÍ  PARA EJECUTAR EL ANÁLISIS DEL MODELO"
+            btRunAnalysis.Dock = DockStyle.Fill
+            btRunAnalysis.Visible = True
         End If
 
         ' The columns must exist before the binding below. DataGridViewFormat looks them up by
@@ -428,8 +427,8 @@ Public Class FormDatas
         Splash.Refresh()
 
         ' Combos and joints start checked, while cases start unchecked.
-        ChekAll(chlbCombos, True)
-        ChekAll(chlbJoints, True)
+        CheckAll(chlbCombos, True)
+        CheckAll(chlbJoints, True)
 
         ' This runs only when chAutoUpdate is checked, which is its designer default.
         GetDatas(False)
@@ -479,40 +478,40 @@ Public Class FormDatas
         Next
     End Function
 
-    Public Sub ChekAll(ByVal ChLb As Object, Check As Boolean)
+    Public Sub CheckAll(ByVal ChLb As Object, Check As Boolean)
         For i As Integer = 0 To ChLb.Items.Count - 1
             ChLb.SetItemChecked(i, Check)
         Next
     End Sub
 
-    Private Sub btCheclAllCases_Click(sender As Object, e As EventArgs) Handles btCheclAllCases.Click
-        ChekAll(chlbCases, True)
+    Private Sub btCheckAllCases_Click(sender As Object, e As EventArgs) Handles btCheckAllCases.Click
+        CheckAll(chlbCases, True)
         GetDatas(False)
     End Sub
 
-    Private Sub btCheclAllCombos_Click(sender As Object, e As EventArgs) Handles btCheclAllCombos.Click
-        ChekAll(chlbCombos, True)
+    Private Sub btCheckAllCombos_Click(sender As Object, e As EventArgs) Handles btCheckAllCombos.Click
+        CheckAll(chlbCombos, True)
         GetDatas(False)
     End Sub
 
-    Private Sub btCheclAllJoints_Click(sender As Object, e As EventArgs) Handles btCheclAllJoints.Click
-        ChekAll(chlbJoints, True)
+    Private Sub btCheckAllJoints_Click(sender As Object, e As EventArgs) Handles btCheckAllJoints.Click
+        CheckAll(chlbJoints, True)
         GetDatas(False)
     End Sub
 
 
-    Private Sub btUnCheclAllCases_Click(sender As Object, e As EventArgs) Handles btUnCheclAllCases.Click
-        ChekAll(chlbCases, False)
+    Private Sub btUnCheckAllCases_Click(sender As Object, e As EventArgs) Handles btUnCheckAllCases.Click
+        CheckAll(chlbCases, False)
         GetDatas(False)
     End Sub
 
-    Private Sub btUnCheclAllCombos_Click(sender As Object, e As EventArgs) Handles btUnCheclAllCombos.Click
-        ChekAll(chlbCombos, False)
+    Private Sub btUnCheckAllCombos_Click(sender As Object, e As EventArgs) Handles btUnCheckAllCombos.Click
+        CheckAll(chlbCombos, False)
         GetDatas(False)
     End Sub
 
-    Private Sub btUnCheclAllJoints_Click(sender As Object, e As EventArgs) Handles btUnCheclAllJoints.Click
-        ChekAll(chlbJoints, False)
+    Private Sub btUnCheckAllJoints_Click(sender As Object, e As EventArgs) Handles btUnCheckAllJoints.Click
+        CheckAll(chlbJoints, False)
         GetDatas(False)
     End Sub
 
@@ -523,20 +522,20 @@ Public Class FormDatas
         GetDatas(False)
     End Sub
 
-    Private Sub btRunAnalisys_Click(sender As Object, e As EventArgs) Handles btRunAnalisys.Click
+    Private Sub btRunAnalisys_Click(sender As Object, e As EventArgs) Handles btRunAnalysis.Click
         ' A nonzero return counts as failure. A zero return that still leaves the model unlocked
         ' is also treated as failure.
         Dim retorno As Integer = SapModel.Analyze.RunAnalysis()
         If retorno = 0 Then
             If SapModel.GetModelIsLocked() Then
-                btRunAnalisys.Visible = False
+                btRunAnalysis.Visible = False
                 ' The lists are rebuilt after the analysis, and the same default checks as in Load
                 ' are applied again.
                 ExtractLoadCases(chlbCases)
                 ExtractLoadCombos(chlbCombos)
                 ExtractJoints(chlbJoints)
-                ChekAll(chlbCombos, True)
-                ChekAll(chlbJoints, True)
+                CheckAll(chlbCombos, True)
+                CheckAll(chlbJoints, True)
                 GetDatas(False)
             Else
                 MsgBox("Ocurrió un error durante la ejecución del análisis del modelo" & vbCr &
@@ -558,26 +557,26 @@ Public Class FormDatas
         ExportDatas(True)
     End Sub
 
-    Private Sub PictureBox6_Click(sender As Object, e As EventArgs) Handles PictureBox6.Click
+    Private Sub PictureBox6_Click(sender As Object, e As EventArgs) Handles pbClose.Click
         Me.Close()
     End Sub
 
-    Private Sub PictureBox6_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox6.MouseLeave
-        PictureBox6.Image = My.Resources.close_normal
+    Private Sub PictureBox6_MouseLeave(sender As Object, e As EventArgs) Handles pbClose.MouseLeave
+        pbClose.Image = My.Resources.close_normal
     End Sub
 
-    Private Sub PictureBox6_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox6.MouseDown
-        PictureBox6.Image = My.Resources.close_pressed
+    Private Sub PictureBox6_MouseDown(sender As Object, e As MouseEventArgs) Handles pbClose.MouseDown
+        pbClose.Image = My.Resources.close_pressed
     End Sub
-    Private Sub PictureBox6_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox6.MouseMove
-        PictureBox6.Image = My.Resources.close_hover
+    Private Sub PictureBox6_MouseMove(sender As Object, e As MouseEventArgs) Handles pbClose.MouseMove
+        pbClose.Image = My.Resources.close_hover
     End Sub
 
     Private Sub cbShcVersions_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbShcVersions.SelectedIndexChanged
         ShcVersionToOpenIndex = cbShcVersions.SelectedIndex
     End Sub
 
-    Private Sub imagHelp_Click_1(sender As Object, e As EventArgs) Handles imagHelp.Click
+    Private Sub imagHelp_Click(sender As Object, e As EventArgs) Handles imagHelp.Click
         Dim FH As New FormHelp
         FH.ShowDialog()
     End Sub
@@ -586,7 +585,6 @@ Public Class FormDatas
     ''' The form has no border, so the header image and the title labels act as the drag area.
     ''' </summary>
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown, PictureBox2.MouseDown, Label1.MouseDown, Label2.MouseDown
-        mPos = MousePosition
         mPos = MousePosition
     End Sub
 
@@ -626,7 +624,7 @@ Public Class FormDatas
         Label4.Text = AppCopyRight
     End Sub
 
-    Private Sub PictureBox1_Paint_1(sender As Object, e As PaintEventArgs) Handles PictureBox1.Paint
+    Private Sub PictureBox1_Paint(sender As Object, e As PaintEventArgs) Handles PictureBox1.Paint
         Label1.Parent = PictureBox1
         Label1.BackColor = Color.Transparent
         Label2.Parent = PictureBox1
