@@ -24,14 +24,14 @@ Partial Class FormData
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormData))
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.Label7 = New System.Windows.Forms.Label()
+        Me.lbReadMoreCombos = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.chlbCombos = New System.Windows.Forms.CheckedListBox()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.Label8 = New System.Windows.Forms.Label()
+        Me.lbReadMoreJoints = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.chlbJoints = New System.Windows.Forms.CheckedListBox()
@@ -61,7 +61,7 @@ Partial Class FormData
         'GroupBox1
         '
         Me.GroupBox1.BackColor = System.Drawing.Color.White
-        Me.GroupBox1.Controls.Add(Me.Label7)
+        Me.GroupBox1.Controls.Add(Me.lbReadMoreCombos)
         Me.GroupBox1.Controls.Add(Me.Label6)
         Me.GroupBox1.Controls.Add(Me.chlbCombos)
         Me.GroupBox1.Controls.Add(Me.Label5)
@@ -75,17 +75,17 @@ Partial Class FormData
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Combinaciones de carga"
         '
-        'Label7
+        'lbReadMoreCombos
         '
-        Me.Label7.AutoSize = True
-        Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label7.ForeColor = System.Drawing.Color.Crimson
-        Me.Label7.Location = New System.Drawing.Point(110, 75)
-        Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(71, 15)
-        Me.Label7.TabIndex = 20
-        Me.Label7.Text = "Leer mas ..."
-        Me.Label7.UseMnemonic = False
+        Me.lbReadMoreCombos.AutoSize = True
+        Me.lbReadMoreCombos.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbReadMoreCombos.ForeColor = System.Drawing.Color.Crimson
+        Me.lbReadMoreCombos.Location = New System.Drawing.Point(110, 75)
+        Me.lbReadMoreCombos.Name = "lbReadMoreCombos"
+        Me.lbReadMoreCombos.Size = New System.Drawing.Size(71, 15)
+        Me.lbReadMoreCombos.TabIndex = 20
+        Me.lbReadMoreCombos.Text = "Leer mas ..."
+        Me.lbReadMoreCombos.UseMnemonic = False
         '
         'Label6
         '
@@ -151,7 +151,7 @@ Partial Class FormData
         'GroupBox3
         '
         Me.GroupBox3.BackColor = System.Drawing.Color.White
-        Me.GroupBox3.Controls.Add(Me.Label8)
+        Me.GroupBox3.Controls.Add(Me.lbReadMoreJoints)
         Me.GroupBox3.Controls.Add(Me.Label2)
         Me.GroupBox3.Controls.Add(Me.Label1)
         Me.GroupBox3.Controls.Add(Me.chlbJoints)
@@ -163,17 +163,17 @@ Partial Class FormData
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "Apoyos"
         '
-        'Label8
+        'lbReadMoreJoints
         '
-        Me.Label8.AutoSize = True
-        Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label8.ForeColor = System.Drawing.Color.Crimson
-        Me.Label8.Location = New System.Drawing.Point(116, 35)
-        Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(71, 15)
-        Me.Label8.TabIndex = 21
-        Me.Label8.Text = "Leer mas ..."
-        Me.Label8.UseMnemonic = False
+        Me.lbReadMoreJoints.AutoSize = True
+        Me.lbReadMoreJoints.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbReadMoreJoints.ForeColor = System.Drawing.Color.Crimson
+        Me.lbReadMoreJoints.Location = New System.Drawing.Point(116, 35)
+        Me.lbReadMoreJoints.Name = "lbReadMoreJoints"
+        Me.lbReadMoreJoints.Size = New System.Drawing.Size(71, 15)
+        Me.lbReadMoreJoints.TabIndex = 21
+        Me.lbReadMoreJoints.Text = "Leer mas ..."
+        Me.lbReadMoreJoints.UseMnemonic = False
         '
         'Label2
         '
@@ -430,6 +430,6 @@ Partial Class FormData
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lbReadMoreCombos As System.Windows.Forms.Label
+    Friend WithEvents lbReadMoreJoints As System.Windows.Forms.Label
 End Class

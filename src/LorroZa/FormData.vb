@@ -5,7 +5,7 @@ Public Class FormData
     Dim ContCombos As Integer
     Dim BackToMainForm As Boolean = False
     Dim RebuildQueued As Boolean = False
-    Dim PresenttUnits As ETABSv17.eUnits
+    Dim PresentUnits As ETABSv17.eUnits
 
 #Region "DataTable"
     ''' <summary>
@@ -36,7 +36,6 @@ Public Class FormData
         mPos = Control.MousePosition
     End Sub
     Private Sub pbBackGround_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbMainLogo.MouseDown, pbBackGround.MouseDown
-        mPos = Control.MousePosition
         mPos = Control.MousePosition
     End Sub
     Private Sub FormData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -91,7 +90,7 @@ Public Class FormData
 #Region "Datos segun MainForm.myCsiModel"
 
 #Region "Funciones generales"
-    Public Sub ChekAll(ByVal ChLb As Object, ByVal Check As Boolean)
+    Public Sub CheckAll(ByVal ChLb As Object, ByVal Check As Boolean)
         'ChLb Es un CheckedListBox
         For i As Integer = 0 To ChLb.Items.Count - 1
             ChLb.SetItemChecked(i, Check)
@@ -238,7 +237,7 @@ Public Class FormData
                 ImagLoading.Visible = True
                 ImagLoading.Enabled = True
                 '-----------------------------------------------------------Guardando unidades
-                PresenttUnits = MainForm.myCsiModel.GetPresentUnits
+                PresentUnits = MainForm.myCsiModel.GetPresentUnits
                 ' Reactions are read in kN and m so the values match the kN and kNm units in the
                 ' column headers; the units the model had before are saved just above and put back
                 ' after the loop.
@@ -268,7 +267,7 @@ Public Class FormData
                     Me.Refresh()
                 Next
                 '-----------------------------------------------------------Regresando unidades
-                MainForm.myCsiModel.SetPresentUnits(PresenttUnits)
+                MainForm.myCsiModel.SetPresentUnits(PresentUnits)
                 UnitsSwitched = False
                 '-----------------------------------------------------------No permitiendo ordenar las columnas
                 For i As Integer = 0 To DataGridView.ColumnCount - 1
@@ -298,7 +297,7 @@ Public Class FormData
             ' The model gets back its units if the failure came while they were switched. The error
             ' message and the return to MainForm happen only while the form is visible.
             ' BackToMainForm makes FormClosing skip the prompt to close the model.
-            If UnitsSwitched Then MainForm.myCsiModel.SetPresentUnits(PresenttUnits)
+            If UnitsSwitched Then MainForm.myCsiModel.SetPresentUnits(PresentUnits)
             If Me.Visible Then
                 MsgBox("Error al solicitar datos")
                 MainForm.Location = New Point(Location.X, Location.Y)
@@ -450,7 +449,7 @@ Public Class FormData
     Private Sub chlbCases_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles chlbJoints.ItemCheck, chlbCombos.ItemCheck
         ' A tick changes no selection, so it rebuilds the table here. ItemCheck fires before the
         ' mark changes, so the rebuild is queued until it has changed; a run of ticks, as from
-        ' ChekAll, queues a single rebuild.
+        ' CheckAll, queues a single rebuild.
         If Not RebuildQueued Then
             RebuildQueued = True
             BeginInvoke(New MethodInvoker(Sub()
@@ -479,7 +478,7 @@ Public Class FormData
         '-------------------------Extrae los datos necesarios
         ExtractLoadCombos(chlbCombos)
         ExtractJoints(chlbJoints)
-        ChekAll(chlbJoints, True)
+        CheckAll(chlbJoints, True)
         '-------------------------Chekea las combinaciones de interés
         For i As Integer = 0 To chlbCombos.Items.Count - 1
             ' Only a combination named exactly "D + ET" is checked by default. If the model has
@@ -492,7 +491,7 @@ Public Class FormData
         GetDatas(False)
     End Sub
 
-    Private Sub Label7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label7.Click
+    Private Sub Label7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.Click
         MsgBox("Los estados de carga recibidos desde Galrevio y la geometría del muro no deben modificarse." + vbCr + vbCr + _
                "Las combinaciones de carga que se envíen de vuelta a Galrevio deben contener todos los estados " + _
                "de carga recibidos y no pueden afectarse por factores de mayoración o minoración." + vbCr + vbCr + _
@@ -502,7 +501,7 @@ Public Class FormData
                MsgBoxStyle.OkOnly, _
                "Seleccionar combinaciones")
     End Sub
-    Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label8.Click
+    Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.Click
         MsgBox("Se deben seleccionar todos los apoyos correspondientes a la base del muro." + vbCr + vbCr + _
                "En el modelo de " + MainForm.CSIProgramName + " se pueden adicionar apoyos que no correspondan con la base del muro, " + _
                "pero estos no deben seleccionarse para enviar de vuelta a Galrevio.", _
@@ -510,17 +509,17 @@ Public Class FormData
                "Seleccionar apoyos")
     End Sub
 
-    Private Sub Label7_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label7.MouseEnter
-        Label7.Font = New Font(Label7.Font, FontStyle.Underline)
+    Private Sub Label7_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.MouseEnter
+        lbReadMoreCombos.Font = New Font(lbReadMoreCombos.Font, FontStyle.Underline)
     End Sub
-    Private Sub Label7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label7.MouseLeave
-        Label7.Font = New Font(Label7.Font, FontStyle.Regular)
+    Private Sub Label7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.MouseLeave
+        lbReadMoreCombos.Font = New Font(lbReadMoreCombos.Font, FontStyle.Regular)
     End Sub
 
-    Private Sub Label8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label8.MouseEnter
-        Label8.Font = New Font(Label8.Font, FontStyle.Underline)
+    Private Sub Label8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.MouseEnter
+        lbReadMoreJoints.Font = New Font(lbReadMoreJoints.Font, FontStyle.Underline)
     End Sub
-    Private Sub Label8_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label8.MouseLeave
-        Label8.Font = New Font(Label8.Font, FontStyle.Regular)
+    Private Sub Label8_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.MouseLeave
+        lbReadMoreJoints.Font = New Font(lbReadMoreJoints.Font, FontStyle.Regular)
     End Sub
 End Class

@@ -544,7 +544,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Name, path and the run option matter only when saving, so they follow this checkbox.
     ''' </summary>
-    Private Sub chGuardarModelo_CheckedChanged(sender As Object, e As EventArgs) Handles chSaveModel.CheckedChanged
+    Private Sub chSaveModel_CheckedChanged(sender As Object, e As EventArgs) Handles chSaveModel.CheckedChanged
         lbModelName.Enabled = chSaveModel.Checked
         lbModelPath.Enabled = chSaveModel.Checked
         edModelName.Enabled = chSaveModel.Checked

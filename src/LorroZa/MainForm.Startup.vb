@@ -259,7 +259,6 @@ Partial Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Result As Boolean
         Dim i As Integer
-        Dim DosPuntos As Point
         Dim TempErr As System.Exception
         Dim CurrentProgramName As String
         Dim TitleMsgBox, TextMsgBox As String
@@ -365,7 +364,6 @@ Partial Public Class MainForm
     Private Sub pbBackGround_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbBackGround.MouseDown, pbMainLogo.MouseDown
         ' Sets the starting point, so the first drag step does not jump.
         mPos = MousePosition
-        mPos = MousePosition
     End Sub
 
     Private Sub pbClose_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbClose.MouseDown
@@ -409,8 +407,6 @@ Partial Public Class MainForm
             Application.DoEvents()
             Me.Refresh()
         Loop Until (counter >= T)
-
-        Exit Sub
     End Sub
 
     Public Function CSIProgramINI() As Boolean

@@ -11,11 +11,11 @@ Partial Public Class MainForm
     Public Sub ProcesandoModelo(ByRef Act As Boolean)
         Try
             If Act Then
-                ' -1 pins the window topmost and -2 releases it; flags &H1 and &H2 make the call
-                ' ignore the zero position and size.
-                SetWindowPos(Me.Handle.ToInt32, -1, 0, 0, 0, 0, &H1 Or &H2)
+                ' HWND_TOPMOST pins the window topmost and HWND_NOTOPMOST releases it; wFlags makes
+                ' the call ignore the zero position and size.
+                SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, wFlags)
             Else
-                SetWindowPos(Me.Handle.ToInt32, -2, 0, 0, 0, 0, &H1 Or &H2)
+                SetWindowPos(Me.Handle.ToInt32, HWND_NOTOPMOST, 0, 0, 0, 0, wFlags)
             End If
 
             ' Any failure in the z-order change or the refresh is ignored, so the controls below

@@ -1,7 +1,0 @@
-Imports System.ComponentModel
-Imports ETABSv17
-
-Partial Public Class MainForm
-    Inherits System.Windows.Forms.Form
-
-End Class
