@@ -491,7 +491,7 @@ Public Class FormData
         GetDatas(False)
     End Sub
 
-    Private Sub Label7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.Click
+    Private Sub lbReadMoreCombos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.Click
         MsgBox("Los estados de carga recibidos desde Galrevio y la geometría del muro no deben modificarse." + vbCr + vbCr + _
                "Las combinaciones de carga que se envíen de vuelta a Galrevio deben contener todos los estados " + _
                "de carga recibidos y no pueden afectarse por factores de mayoración o minoración." + vbCr + vbCr + _
@@ -501,7 +501,7 @@ Public Class FormData
                MsgBoxStyle.OkOnly, _
                "Seleccionar combinaciones")
     End Sub
-    Private Sub Label8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.Click
+    Private Sub lbReadMoreJoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.Click
         MsgBox("Se deben seleccionar todos los apoyos correspondientes a la base del muro." + vbCr + vbCr + _
                "En el modelo de " + MainForm.CSIProgramName + " se pueden adicionar apoyos que no correspondan con la base del muro, " + _
                "pero estos no deben seleccionarse para enviar de vuelta a Galrevio.", _
@@ -509,17 +509,17 @@ Public Class FormData
                "Seleccionar apoyos")
     End Sub
 
-    Private Sub Label7_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.MouseEnter
+    Private Sub lbReadMoreCombos_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.MouseEnter
         lbReadMoreCombos.Font = New Font(lbReadMoreCombos.Font, FontStyle.Underline)
     End Sub
-    Private Sub Label7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.MouseLeave
+    Private Sub lbReadMoreCombos_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreCombos.MouseLeave
         lbReadMoreCombos.Font = New Font(lbReadMoreCombos.Font, FontStyle.Regular)
     End Sub
 
-    Private Sub Label8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.MouseEnter
+    Private Sub lbReadMoreJoints_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.MouseEnter
         lbReadMoreJoints.Font = New Font(lbReadMoreJoints.Font, FontStyle.Underline)
     End Sub
-    Private Sub Label8_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.MouseLeave
+    Private Sub lbReadMoreJoints_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReadMoreJoints.MouseLeave
         lbReadMoreJoints.Font = New Font(lbReadMoreJoints.Font, FontStyle.Regular)
     End Sub
 End Class

@@ -522,7 +522,7 @@ Public Class FormDatas
         GetDatas(False)
     End Sub
 
-    Private Sub btRunAnalisys_Click(sender As Object, e As EventArgs) Handles btRunAnalysis.Click
+    Private Sub btRunAnalysis_Click(sender As Object, e As EventArgs) Handles btRunAnalysis.Click
         ' A nonzero return counts as failure. A zero return that still leaves the model unlocked
         ' is also treated as failure.
         Dim retorno As Integer = SapModel.Analyze.RunAnalysis()
@@ -557,18 +557,18 @@ Public Class FormDatas
         ExportDatas(True)
     End Sub
 
-    Private Sub PictureBox6_Click(sender As Object, e As EventArgs) Handles pbClose.Click
+    Private Sub pbClose_Click(sender As Object, e As EventArgs) Handles pbClose.Click
         Me.Close()
     End Sub
 
-    Private Sub PictureBox6_MouseLeave(sender As Object, e As EventArgs) Handles pbClose.MouseLeave
+    Private Sub pbClose_MouseLeave(sender As Object, e As EventArgs) Handles pbClose.MouseLeave
         pbClose.Image = My.Resources.close_normal
     End Sub
 
-    Private Sub PictureBox6_MouseDown(sender As Object, e As MouseEventArgs) Handles pbClose.MouseDown
+    Private Sub pbClose_MouseDown(sender As Object, e As MouseEventArgs) Handles pbClose.MouseDown
         pbClose.Image = My.Resources.close_pressed
     End Sub
-    Private Sub PictureBox6_MouseMove(sender As Object, e As MouseEventArgs) Handles pbClose.MouseMove
+    Private Sub pbClose_MouseMove(sender As Object, e As MouseEventArgs) Handles pbClose.MouseMove
         pbClose.Image = My.Resources.close_hover
     End Sub
 
